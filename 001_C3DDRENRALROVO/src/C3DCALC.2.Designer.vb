@@ -1,0 +1,52 @@
+Partial Class C3DCALC
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ArquivoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExportarPlanilhaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RESETA_TC As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ResetarTCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RESET_OFFSET As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ResetarOffsetTubotampaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents INVERSAO As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MostarInversõesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RESETAR_C As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ResetarCoefCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AjudaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SobreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MOSTRA_VELOC As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MostrarMaiorQueVmáxToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MostrarMenorQueVmínToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents AjudaToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DToolStripMenuItem As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ColunasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EscolherToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerTodasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalvarEstadoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DesmarcarTodasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DEFINIR_COMO As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents DefinirTodosComoEsteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents catalog_parh As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents catalog_path As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents DrenagemToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LerEquaçõesDeChuvaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EscolherEquaçãoDeChuvaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EsgotoToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CalcularPopulaçãoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NumerarARedeToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ParâmetrosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalvarParametrosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RelerParâmetrosToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditarCoeficienteDeRetardoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CalcularToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,469 @@
+Imports C3D_DREN_RALROVO.C3DRENESG
+Imports System.Drawing.Drawing2D
+Imports Autodesk.AECC.Interop.Pipe
+
+Partial Public Class C3DCALC
+
+
+    Inherits System.Windows.Forms.Form
+
+    Private Sub desenha_perfil()
+
+        Dim ESTI As Integer
+        Dim ESTF As Integer
+        Dim ZI, ZF As Double
+        Dim DI, DF As Double
+        Dim ALF As Double
+        Dim OXI, OYI, OXF, OYF As Double
+        Dim TB As AeccPipe
+        Dim B1 As Bitmap
+        Dim GR As Graphics
+        Dim MM As Double
+        Dim PT As Object
+        Dim IND As Integer
+        Dim res
+
+        B1 = New Bitmap(PictureBox1.Width, PictureBox1.Height)
+
+        PictureBox1.BackColor = PREVIEW_BACKGROUND
+
+        Try
+            If DataGridView1.SelectedRows.Count = 0 Then
+                Exit Sub
+            End If
+            ESTI = DataGridView1.SelectedRows.Item(0).Index
+
+            ' The row after the last pipe (QTD + 1) is the end node and has no pipe, so it shows a
+            ' blank image.
+            If ESTI > QTD Then
+                PictureBox1.Image = B1
+                Exit Sub
+            End If
+
+            TB = LTUBO(ESTI)
+
+            ALF = Math.Atan2(TB.EndPoint.Y - TB.StartPoint.Y, TB.EndPoint.X - TB.StartPoint.X)
+            OXI = TB.StartPoint.X - OVERDIST * Math.Cos(ALF)
+            OYI = TB.StartPoint.Y - OVERDIST * Math.Sin(ALF)
+            OXF = TB.EndPoint.X + OVERDIST * Math.Cos(ALF)
+            OYF = TB.EndPoint.Y + OVERDIST * Math.Sin(ALF)
+
+            TB = Nothing
+
+            If ESTI <= QTD Then
+                GR = Graphics.FromImage(B1)
+
+                ' This uses the selected pipe's ext. It has to be taken here because
+                ' get_lin_values further down overwrites ext with the lengths of neighbouring
+                ' pipes.
+                exttotal = ext + OVERDIST * 2
+
+                PT = get_elevs(LTRSURF(ESTI), OXI, OYI, OXF, OYF)
+
+                ws = PictureBox1.Width
+                hs = PictureBox1.Height
+
+                maxc = Math.Max(ctm, ctj)
+                minc = Math.Min(cfj, cfm)
+
+                ' Odd indices of PT hold terrain elevations. The vertical range is widened from
+                ' the pipe's top and invert levels so the terrain always fits in the picture.
+                For I = 1 To UBound(PT) Step 2
+                    maxc = Math.Max(maxc, PT(I))
+                    minc = Math.Min(minc, PT(I))
+                Next
+
+                DI = PT(0)
+                DF = PT(1)
+
+                desenha_prof_err(DI, DF, GR)
+
+                ' PT alternates distance and elevation, so each pass takes one (distance,
+                ' elevation) pair. The segment runs from the previous pair to this one.
+                For I = 0 To UBound(PT) Step 2
+                    ZI = PT(I)
+                    ZF = PT(I + 1)
+                    GR.DrawLine(New Pen(PREVIEW_TERRENO, 1), get_pix_h(DF, DI), get_pix_h(ZF, ZI))
+                    desenha_prof_err(ZI, ZF, GR)
+                    DI = ZI
+                    DF = ZF
+                Next
+
+                ' From here DI and ZI are horizontal positions, no longer elevations. The pipe
+                ' starts at OVERDIST and ends at ext + OVERDIST, because the terrain was sampled
+                ' OVERDIST beyond both ends.
+                DI = OVERDIST
+                ZI = ext + OVERDIST
+
+                If LSTRUCTURE_TYPE(ESTI).TIPO = "ALA" Then
+                    MM = cfm + dn + wtk + get_param_SI(LTUBO(ESTI).StartStructure, "SVPC", 0.3)
+                ElseIf LSTRUCTURE_TYPE(ESTI).TIPO = "CP" Then
+                    MM = cfm + 0.3
+                Else
+                    MM = ctm
+                End If
+                ' The structure is drawn from its top MM down to the invert less the floor
+                ' thickness "FTh", which defaults to 0.15.
+                GR.DrawLine(New Pen(PREVIEW_PV, 3), get_pix_h(MM, DI), get_pix_h(cfm - get_param_SI(LTUBO(ESTI).StartStructure, "FTh", 0.15), DI))
+                If LSTRUCTURE_TYPE(LPOUT(ESTI)).TIPO = "ALA" Then
+                    MM = cfj + dn + wtk + get_param_SI(LTUBO(ESTI).EndStructure, "SVPC", 0.3)
+                ElseIf LSTRUCTURE_TYPE(LPOUT(ESTI)).TIPO = "CP" Then
+                    MM = cfj + 0.3
+                Else
+                    MM = ctj
+                End If
+                GR.DrawLine(New Pen(PREVIEW_PV, 3), get_pix_h(MM, ZI), get_pix_h(cfj - get_param_SI(LTUBO(ESTI).EndStructure, "FTh", 0.15), ZI))
+                ' This lists every pipe entering the downstream structure, the selected one
+                ' included. Each get_lin_values call replaces ctm, cfm, dn, ext and the rest with
+                ' that pipe's values. Other incoming pipes are drawn with their own length, ending
+                ' at ZI.
+                For Each IND In LPIN(LPOUT(ESTI))
+                    get_lin_values(IND)
+                    If IND = ESTI Then
+                        desena_prof_tubo(GR, DI, ZI, PREVIEW_TUBO)
+                    Else
+                        desena_prof_tubo(GR, ZI - ext, ZI, PREVIEW_TUBO2)
+                    End If
+                Next
+                If LPIN(ESTI) IsNot Nothing Then
+                    For Each IND In LPIN(ESTI)
+                        get_lin_values(IND)
+                        desena_prof_tubo(GR, DI - ext, DI, PREVIEW_TUBO2)
+                    Next
+                End If
+                If LPOUT(ESTI) <= QTD Then
+                    get_lin_values(LPOUT(ESTI))
+                    desena_prof_tubo(GR, ZI, ZI + ext, PREVIEW_TUBO2)
+                End If
+            End If
+
+        Catch ex As Exception
+
+        End Try
+
+        PictureBox1.Image = B1
+
+    End Sub
+
+    Private Sub calcula_sliders()
+
+        Dim CURRENT_LINE As Integer
+        Dim MINOF, MAXOF As Double
+        Dim ESTM As Double
+
+        If DataGridView1.SelectedRows.Count > 0 Then
+            CURRENT_LINE = DataGridView1.SelectedRows.Item(0).Index
+
+            slider_cfm.Enabled = True
+            BTSUBSTPV.Enabled = True
+
+            If CURRENT_LINE <= QTD Then
+                get_lin_values(CURRENT_LINE)
+                slider_cfj.Enabled = True
+                BTSUBSTTB.Enabled = True
+            Else
+                ' The end-node row has no pipe of its own, so the values come from the row before
+                ' it and the downstream slider is disabled.
+                get_lin_values(CURRENT_LINE - 1)
+                slider_cfj.Enabled = False
+                BTSUBSTTB.Enabled = False
+            End If
+
+            ' This is the shallowest allowed depth: cover plus wall plus diameter. For example,
+            ' 1.00 + 0.05 + 0.40 gives 1.45 m.
+            MINOF = COBRIMENTO + wtk + dn
+
+            If CURRENT_LINE <= QTD Then
+                ESTM = ctj - cd
+                ' The cap at PRFMAX is applied first and the raise to MINOF second, so MINOF wins
+                ' when MINOF > PRFMAX.
+                If ESTM > PRFMAX Then
+                    ESTM = PRFMAX
+                End If
+                If ESTM < MINOF Then
+                    ESTM = MINOF
+                End If
+                With slider_cfj
+                    .Minimum = CInt(MINOF * 100)
+                    .Maximum = CInt(PRFMAX * 100)
+                    ' Sliders work in centimetres. A depth of 1.80 m becomes value 180.
+                    .Value = 100 * ESTM
+                End With
+            End If
+
+            ESTM = ctm - cfm
+            If ESTM > PRFMAX Then
+                ESTM = PRFMAX
+            End If
+            If ESTM < MINOF Then
+                ESTM = MINOF
+            End If
+            With slider_cfm
+                .Minimum = CInt(MINOF * 100)
+                .Maximum = CInt(PRFMAX * 100)
+                .Value = 100 * ESTM
+            End With
+        Else
+            slider_cfj.Enabled = False
+            slider_cfm.Enabled = False
+            BTSUBSTTB.Enabled = False
+            BTSUBSTPV.Enabled = False
+        End If
+        desenha_perfil()
+
+    End Sub
+
+    Private Sub get_surface_data_source()
+        Dim DR As DataRow
+        DT_SURF.Clear()
+
+        For Each SURF As Autodesk.AECC.Interop.Land.IAeccSurface In LandApp.ActiveDocument.Surfaces
+            DR = DT_SURF.NewRow()
+            DR("SURF") = SURF.Name
+            DT_SURF.Rows.Add(DR)
+        Next
+
+        ' A blank entry is always added after the drawing's surfaces, so the list is never empty.
+        DR = DT_SURF.NewRow()
+        DR("SURF") = ""
+        DT_SURF.Rows.Add(DR)
+    End Sub
+
+    Private Sub zomm_to()
+        Dim PT1, PT2, IPT, DOF, TCORR, VCORR
+        Dim PRIMEIRO As Boolean = True
+
+        With DataGridView1
+            For Each LINHA As DataGridViewRow In DataGridView1.SelectedRows
+                ' Row QTD + 1 has no pipe and is left out of the bounding box.
+                If LINHA.Index <> QTD + 1 Then
+                    LTUBO(LINHA.Index).GetBoundingBox(IPT, DOF)
+                    If PRIMEIRO Then
+                        PT1 = IPT
+                        PT2 = DOF
+                        PRIMEIRO = False
+                    Else
+                        If IPT(0) < PT1(0) Then
+                            PT1(0) = IPT(0)
+                        End If
+                        If IPT(1) < PT1(1) Then
+                            PT1(1) = IPT(1)
+                        End If
+                        If DOF(0) > PT2(0) Then
+                            PT2(0) = DOF(0)
+                        End If
+                        If DOF(1) > PT2(1) Then
+                            PT2(1) = DOF(1)
+                        End If
+                    End If
+                End If
+            Next
+        End With
+
+        If PRIMEIRO = False Then
+            'zoom pra encaixar no GRAFICO
+            TCORR = (PT2(0) - PT1(0)) / 2
+            VCORR = (PT2(0) - PT1(0)) / 2
+            PT1(0) = PT1(0) - TCORR
+            PT1(1) = PT1(1) - VCORR
+            PT2(0) = PT2(0) + TCORR
+            PT2(1) = PT2(1) + VCORR
+
+            AcadApp.ZoomWindow(PT1, PT2)
+        End If
+
+    End Sub
+
+    Private Sub salva_estado_colunas()
+        Dim DRENLAY_OFF_COLS As String = ""
+        Dim LASTCOLUMN As DataGridViewColumn = DataGridView1.Columns.GetLastColumn(DataGridViewElementStates.Visible, DataGridViewElementStates.None)
+
+        If LASTCOLUMN IsNot Nothing Then
+            Dim LC(LASTCOLUMN.DisplayIndex) As String
+
+            For I = 0 To DataGridView1.Columns.Count - 1
+                With DataGridView1.Columns(I)
+                    ' Names are padded with spaces so only whole names listed in COLLSOFF match.
+                    If COLLSOFF.IndexOf(" " + .Name + " ") < 0 Then
+                        If .Visible Then
+                            ' The text is placed by display order, without the first character of
+                            ' the name. Hidden columns leave Nothing slots, and String.Concat
+                            ' treats them as empty.
+                            LC(.DisplayIndex) = ", " + .Name.Substring(1)
+                        End If
+                    End If
+                End With
+            Next
+
+            DRENLAY_OFF_COLS = String.Concat(LC)
+        End If
+
+        ' Each entry starts with ", ", which Substring(2) removes. For example, ", A, B" becomes
+        ' "A, B". With no visible column, the result is "".
+        If DRENLAY_OFF_COLS = "" Then
+            DRENLAY_OFF_COLS = ", "
+        End If
+
+        If CURRENT_CALC_MODE = 1 Then
+            DREN_COLS = DRENLAY_OFF_COLS.Substring(2)
+        Else
+            RALROVO_COLS = DRENLAY_OFF_COLS.Substring(2)
+        End If
+
+    End Sub
+
+    Private Sub read_eqs()
+        Dim I As Integer = 0
+        Dim ESTINI, R As String
+        Dim IND
+        Dim DR As DataRow
+        Dim FIM As Boolean = True
+
+        DT_EQ.Clear()
+
+        While FIM
+            ' Keys 0, 1, 2 and so on are read until the first empty one, so a gap in the numbering
+            ' ends the list.
+            ESTINI = GPPS(INIFILE, "EQS", I, "")
+            FIM = (ESTINI <> "")
+            If FIM Then
+                ' The entry is city, state, equation. Any comma inside the equation would split
+                ' it, and only the third field is kept.
+                IND = ESTINI.Split(",")
+                DR = DT_EQ.NewRow()
+                DR("ID") = I
+                DR("ESTADO") = IND(1)
+                DR("CIDADE") = IND(0)
+                DR("EQ") = IND(2)
+                DT_EQ.Rows.Add(DR)
+                I += 1
+            End If
+        End While
+
+        If I = 0 Then
+            DR = DT_EQ.NewRow()
+            DR("ID") = 0
+            DR("ESTADO") = "PR"
+            DR("CIDADE") = "Curitiba"
+            DR("EQ") = "5950 * Tr ^ 0.217 / ( tc + 26 ) ^ 1.15"
+            DT_EQ.Rows.Add(DR)
+        End If
+
+    End Sub
+
+    Private Sub corrige_profs(ByVal i As Integer)
+        Dim CFTEMP As Double
+
+        If CORRIGEDPROF Then
+            get_lin_values(i)
+
+            ' For example, cover 1.00, dn 0.40, wtk 0.05 and margin 0.02 give 1.47. With ctm =
+            ' 100.00 the invert becomes 98.53.
+            CFTEMP = COBRIMENTO + dn + wtk + 0.02
+
+            If gsem + COBRIMENTO > ctm Then
+                LCFM(i) = ctm - CFTEMP
+            End If
+            If cd + wtk + dn + COBRIMENTO > ctj Then
+                LCD(i) = ctj - CFTEMP
+                ' The downstream pipe's upstream invert is never left above this pipe's downstream
+                ' invert.
+                LCFM(LPOUT(i)) = Math.Min(LCFM(LPOUT(i)), LCD(i))
+            End If
+        End If
+
+        If ALINHAGERATRIZ Then
+            Dim MAX, HCAL As Double
+            If LPIN(i) IsNot Nothing Then
+                get_lin_values(i)
+                MAX = cfm + dn
+                ' HCAL keeps this pipe's diameter, because get_lin_values inside the loop
+                ' overwrites dn.
+                HCAL = dn
+
+                For Each IND As Integer In LPIN(i)
+                    get_lin_values(IND)
+                    If cd + dn < MAX Then
+                        LCFM(i) = cd + dn - HCAL
+                        MAX = LCFM(i) + dn
+                    End If
+                Next
+            End If
+
+            If LPOUT(i) <= QTD Then
+                get_lin_values(i)
+                MAX = cd + dn
+                get_lin_values(LPOUT(i))
+                ' The downstream pipe's crown is lowered to this pipe's downstream crown when it
+                ' sits higher.
+                If MAX < cfm + dn Then
+                    LCFM(LPOUT(i)) = MAX - dn
+                End If
+            End If
+        End If
+
+    End Sub
+
+    Private Sub reescreve_nomes_tabela()
+        Dim I As Integer
+        Dim PARAM_NUMERACAO_PV As Short = get_param_SI(NET, "C3DRENESG_NUM", 1)
+
+        For I = 0 To QTD
+            DataGridView1.Rows(I).HeaderCell.Value = get_pv_name(I, PARAM_NUMERACAO_PV) + "->" + get_pv_name(LPOUT(I), PARAM_NUMERACAO_PV)
+        Next
+
+        'o fim tem nome artifical
+        DataGridView1.Rows(I).HeaderCell.Value = get_pv_name(I, PARAM_NUMERACAO_PV)
+    End Sub
+
+    Private Function GET_PARAM_SF(ByVal OBJ As PFSF, ByVal TAG As String) As Double
+        Return get_param_SI(PARTLIST.Item(OBJ.PF).SizeFilters.Item(OBJ.SF), TAG, 0)
+    End Function
+
+    Private Sub TROCA_DNS(ByVal I As Integer)
+        Dim PF, SF As Integer
+        Dim TIPO As String
+        Dim DNMIN As Double
+        Dim ATUAL
+
+        corrige_profs(I)
+
+        PF = LPIPE_TYPE(I).PF
+        SF = LPIPE_TYPE(I).SF
+        TIPO = GET_GID_PROP(PARTLIST.Item(PF).Guid, "TIPO")
+
+        get_lin_values(I)
+
+        DNMIN = dn
+
+        ' DNMIN stays at the starting pipe's diameter. Every smaller pipe downstream gets the
+        ' starting pipe's part family and size. The loop depends on the LPOUT chain reaching an
+        ' index above QTD.
+        While LPOUT(I) <= QTD
+            I = LPOUT(I)
+            get_lin_values(I)
+            If dn < DNMIN Then
+                LPIPE_TYPE(I).PF = PF
+                LPIPE_TYPE(I).SF = SF
+                LPIPE_TYPE(I).TIPO = TIPO
+                set_dn_datasource(I)
+                corrige_profs(I)
+            End If
+        End While
+
+    End Sub
+
+    Private Sub marcar_todas(ByVal valor As Boolean)
+        ' The flag is cleared while visibility changes for all columns, and the column state is
+        ' saved once at the end.
+        PROCESSA_EVENTOS = False
+        For Each COL As DataGridViewColumn In DataGridView1.Columns
+            If COLLSOFF.IndexOf(" " + COL.Name + " ") < 0 Then
+                COL.Visible = valor
+            End If
+        Next
+        salva_estado_colunas()
+        PROCESSA_EVENTOS = True
+    End Sub
+
+End Class
