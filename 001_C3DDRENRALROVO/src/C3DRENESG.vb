@@ -1160,7 +1160,7 @@ proximo:
     Public Function get_pipes_in(ByVal pv As AeccStructure) As AeccPipe()        'retorna as tubucaes q se coenctam a ele com elevação bajo
 
         Dim NP As String = " "
-        get_pipes_in = Nothing
+        Dim tubos() As AeccPipe = Nothing
         Dim tubo As AeccPipe
         Dim I As Integer = 0
         Dim I2 As Integer = 0
@@ -1173,8 +1173,8 @@ proximo:
                     If .ObjectID = tubo.EndStructure.ObjectID Then
                         If NP.IndexOf(" " & tubo.ObjectID.ToString & " ") < 0 Then
                             NP &= tubo.ObjectID & " "
-                            ReDim Preserve get_pipes_in(L)
-                            get_pipes_in(L) = tubo
+                            ReDim Preserve tubos(L)
+                            tubos(L) = tubo
                             L += 1
                         End If
                     End If
@@ -1184,7 +1184,7 @@ proximo:
                 I2 += 1
             Loop
         End With
-
+        Return tubos
     End Function
 
 

@@ -718,7 +718,7 @@ Public Module COMANDOS
 
         Dim objProgress As New MyProgressMeter
         objProgress.seta_params(sset.Count, H(103))
-        For Each PV In sset
+        For Each PV As Object In sset
             PV.surface = SURF
             ' Cancel is checked after the assignment, so the current item is already set when
             ' the loop stops.

@@ -1,0 +1,2 @@
+Namespace Autodesk.AutoCAD.Runtime
+End Namespace
