@@ -24,7 +24,7 @@ Namespace Autodesk.AutoCAD.Host
                 k.SetValue("SharedContentPath", catalog & "\Metric")
             End Using
             ' Mono's file registry keeps key names in lower case: a link gives the key its name as on Windows.
-            Dim dir = Path.Combine(If(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "registry")), "CurrentUser", prefs.ToLower().Replace("\", "/"))
+            Dim dir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "registry", "CurrentUser", prefs.ToLower().Replace("\", "/"))
             symlink("aeccuinetwork" & Application.Version.ToString(2), Path.Combine(dir, "AeccUiNetwork" & Application.Version.ToString(2)))
             Plugin = Assembly.LoadFrom(pluginDll)
             For Each t In Plugin.GetExportedTypes().Where(Function(x) GetType(IExtensionApplication).IsAssignableFrom(x))
