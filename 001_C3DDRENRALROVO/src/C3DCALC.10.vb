@@ -4,6 +4,24 @@ Partial Public Class C3DCALC
 
     Dim LCOEFR As Object
 
+    ''' <summary>
+    ''' Coeficientes de retardo na forma do XData DREN_4_COEF_RETARDO: {nome, {área, coeficiente, 0},
+    ''' ...}, por área crescente. O padrão é uma linha só: coeficiente 1 a partir da área 0.
+    ''' </summary>
+    Private Sub get_coef_retardo()
+        LCOEFR = New Object() {"DREN_4_COEF_RETARDO", New Double() {0, 1, 0}}
+    End Sub
+
+    ''' <summary>
+    ''' O coeficiente da última linha cuja área não passa da área dada; abaixo da primeira, o dela.
+    ''' </summary>
+    Private Function get_val_cr(ByVal area As Double) As Double
+        get_val_cr = LCOEFR(1)(1)
+        For i As Integer = 1 To UBound(LCOEFR)
+            If LCOEFR(i)(0) <= area Then get_val_cr = LCOEFR(i)(1)
+        Next
+    End Function
+
     Private Sub ExportarPlanilhaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportarPlanilhaToolStripMenuItem.Click
         Dim dialogoSalvar As New SaveFileDialog
         dialogoSalvar.FileName = CStr(AcadApp.ActiveDocument.FullName) + "(" + NET.Name + ").htm"

@@ -278,10 +278,13 @@ Partial Public Class C3DCALC
 						Select Case column_name
 
 							Case "DPRFM"
+								save_to_undo("DCFM,DCD")
 								troca_cota(val, True, row_index)
 							Case "DPRFJ"
+								save_to_undo("DCFM,DCD")
 								troca_cota(val, False, row_index)
 							Case "DINCTB"
+								save_to_undo("DCFM,DCD")
 								Dim linha = DataGridView1.Rows(row_index)
 								' Converts the slope into a downstream depth. For example, DCTJ
 								' 102.0 - (LCFM 100.0 - 50 × 0.01) = 2.5.

@@ -355,9 +355,8 @@ Partial Public Class C3DCALC
         Dim col_name As String
         Dim j, oper As Integer
         For Each col As DataGridViewColumn In DataGridView1.Columns
-            ' Each name in COLLSOFF needs a space on both sides, and a match at index 0 does not
-            ' count, so the list must not start with the first name.
-            If COLLSOFF.IndexOf(" " & col.Name & " ") > 0 Then
+            ' Each name in COLLSOFF needs a space on both sides.
+            If COLLSOFF.IndexOf(" " & col.Name & " ") >= 0 Then
                 col.Visible = False
             Else
                 ' The column name without its first letter is compared to the list, e.g. "DCTM"

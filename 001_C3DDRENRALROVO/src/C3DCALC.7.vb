@@ -145,6 +145,38 @@ Partial Public Class C3DCALC
 
     End Sub
 
+    ''' <summary>
+    ''' O ponto da figura de uma cota a uma distância do início: a escala horizontal põe exttotal na
+    ''' largura ws, a vertical é ela vezes PREVIEW_EXAGERO, com (maxc + minc) / 2 no meio da altura.
+    ''' </summary>
+    Private Function get_pix_h(ByVal cota As Double, ByVal dist As Double) As PointF
+        Dim ESC As Double = ws / exttotal
+        Return New PointF(dist * ESC, hs / 2 - (cota - (maxc + minc) / 2) * ESC * PREVIEW_EXAGERO)
+    End Function
+
+    ''' <summary>
+    ''' Marca sob o ponto do terreno o limite do cobrimento e o da profundidade máxima.
+    ''' </summary>
+    Private Sub desenha_prof_err(ByVal dist As Double, ByVal cota As Double, ByVal GR As Graphics)
+        Dim P As PointF = get_pix_h(cota - COBRIMENTO, dist)
+        GR.FillRectangle(New SolidBrush(PREVIEW_COBRIMENTO), P.X - 1, P.Y - 1, 3, 3)
+        P = get_pix_h(cota - PRFMAX, dist)
+        GR.FillRectangle(New SolidBrush(PREVIEW_PROFMAX), P.X - 1, P.Y - 1, 3, 3)
+    End Sub
+
+    ''' <summary>
+    ''' Desenha o tubo carregado por get_lin_values de (XI, cfm) a (XF, cd): geratrizes inferior e
+    ''' superior na cor dada, ou em PREVIEW_TUBOERR se uma profundidade fere o cobrimento ou PRFMAX,
+    ''' e a lâmina d'água hlam acima da inferior.
+    ''' </summary>
+    Private Sub desena_prof_tubo(ByVal GR As Graphics, ByVal XI As Double, ByVal XF As Double, ByVal COR As Color)
+        Dim MINP As Double = COBRIMENTO + wtk + dn
+        If prfm < MINP Or prfm > PRFMAX Or prfj < MINP Or prfj > PRFMAX Then COR = PREVIEW_TUBOERR
+        GR.DrawLine(New Pen(COR, 2), get_pix_h(cfm, XI), get_pix_h(cd, XF))
+        GR.DrawLine(New Pen(COR, 2), get_pix_h(cfm + dn, XI), get_pix_h(cd + dn, XF))
+        GR.DrawLine(New Pen(PREVIEW_LAMINA, 1), get_pix_h(cfm + hlam, XI), get_pix_h(cd + hlam, XF))
+    End Sub
+
     Private Sub calcula_sliders()
 
         Dim CURRENT_LINE As Integer

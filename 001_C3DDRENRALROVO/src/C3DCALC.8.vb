@@ -35,7 +35,7 @@ Partial Public Class C3DCALC
         ' Cleared so the grid writes below are not handled as user edits.
         PROCESSA_EVENTOS = False
 
-        Dim V
+        Dim V, R()
         For i As Integer = 0 To UBound(L)
             Dim _var As String = L(i)(0)
             Dim _value As Object = L(i)(1)
@@ -79,10 +79,11 @@ Partial Public Class C3DCALC
             End Select
 
             ' Grows the result one slot per pair, keeping the input order.
-            ReDim Preserve do_undo_redo(i)
-            do_undo_redo(i) = New Object() {_var, V}
+            ReDim Preserve R(i)
+            R(i) = New Object() {_var, V}
 
         Next
+        Return R
     End Function
     Private Sub enable_undo_redo()
         ' Each button is enabled only while its list holds at least one snapshot.

@@ -25,6 +25,19 @@ Public Class INICIALIZACAO
             OVERRRIDEDESCRIPTION = GPPS(INIFILE, "C3DNUM", "OVERRRIDEDESCRIPTION", "TRUE")
             CURRLANG = GPPS(INIFILE, "PLAN", "CURRLANG", "PORTUGUES")
             USEFILTRO = True
+            QTDERROS = CInt(GPPS(INIFILE, "OPCOES", "QTDERROS", "100"))
+            CORRIGEDPROF = GPPS(INIFILE, "OPCOES", "CORRIGEDPROF", "FALSE")
+            ALINHAGERATRIZ = GPPS(INIFILE, "OPCOES", "ALINHAGERATRIZ", "FALSE")
+            AUTOCORRIGEDECL = GPPS(INIFILE, "OPCOES", "AUTOCORRIGEDECL", "FALSE")
+            PREVIEW_COBRIMENTO = le_cor("COBRIMENTO", "Orange")
+            PREVIEW_PROFMAX = le_cor("PROFMAX", "Red")
+            PREVIEW_TUBOERR = le_cor("TUBOERR", "Magenta")
+            PREVIEW_LAMINA = le_cor("LAMINA", "Cyan")
+            PREVIEW_BACKGROUND = le_cor("BACKGROUND", "Black")
+            PREVIEW_TERRENO = le_cor("TERRENO", "Lime")
+            PREVIEW_PV = le_cor("PV", "White")
+            PREVIEW_TUBO = le_cor("TUBO", "Yellow")
+            PREVIEW_TUBO2 = le_cor("TUBO2", "Gray")
 
             Dim loc As String = SystemObjects.DynamicLinker.ProductKey + "\Applications"
 
@@ -70,6 +83,15 @@ Public Class INICIALIZACAO
             MsgBox(Err.Description)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A cor que CORES grava na seção PREVIEW: Color.Name, um nome ou o ARGB em hexadecimal.
+    ''' </summary>
+    Private Function le_cor(ByVal chave As String, ByVal padrao As String) As Color
+        Dim nome As String = GPPS(INIFILE, "PREVIEW", chave, padrao)
+        le_cor = Color.FromName(nome)
+        If Not le_cor.IsKnownColor Then le_cor = Color.FromArgb(Convert.ToInt32(nome, 16))
+    End Function
 
     Sub Terminate() Implements Autodesk.AutoCAD.Runtime.IExtensionApplication.Terminate
 

@@ -11,8 +11,13 @@ Namespace Autodesk.AECC.Interop.Land
         aeccFalse = 1
     End Enum
 
+    Public Interface IAeccPoint3d
+        Property Z As Double
+    End Interface
+
     ''' <summary>A live point of a part: setting X, Y or Z moves the part.</summary>
     Public Class AeccPoint3d
+        Implements IAeccPoint3d
         Private ReadOnly owner As XElement
         Private ReadOnly prefix As String
 
@@ -48,7 +53,7 @@ Namespace Autodesk.AECC.Interop.Land
             End Set
         End Property
 
-        Public Property Z As Double
+        Public Property Z As Double Implements IAeccPoint3d.Z
             Get
                 Return Coord("z")
             End Get

@@ -15,6 +15,11 @@ Namespace Autodesk.AECC.Interop.Pipe
         aeccDomStructure = 2
     End Enum
 
+    Public Enum AeccStructureControlSumpBy
+        aeccControlSumpByDepth = 0
+        aeccControlSumpByElevation = 1
+    End Enum
+
     Public Enum AeccPipeConnectorPos
         aeccPipeStart = 0
         aeccPipeEnd = 1
@@ -173,7 +178,12 @@ Namespace Autodesk.AECC.Interop.Pipe
         End Function
     End Class
 
+    Public Interface IAeccPartFamily
+        ReadOnly Property SizeFilters As AeccPartSizeFilters
+    End Interface
+
     Public Class AeccPartFamily
+        Implements IAeccPartFamily
         Friend ReadOnly Node As XElement
 
         Public Sub New(node As XElement)
@@ -198,7 +208,7 @@ Namespace Autodesk.AECC.Interop.Pipe
             End Get
         End Property
 
-        Public ReadOnly Property SizeFilters As AeccPartSizeFilters
+        Public ReadOnly Property SizeFilters As AeccPartSizeFilters Implements IAeccPartFamily.SizeFilters
             Get
                 Return New AeccPartSizeFilters(Node)
             End Get
@@ -569,6 +579,16 @@ Namespace Autodesk.AECC.Interop.Pipe
             Next
             MyBase.Delete()
         End Sub
+
+        ''' <summary>The rim's height above the surface it follows.</summary>
+        Public Property SurfaceAdjustmentValue As Double
+            Get
+                Return Num("rimadj")
+            End Get
+            Set(value As Double)
+                SetNum("rimadj", value)
+            End Set
+        End Property
     End Class
 
     Public Class AeccPipe
@@ -636,6 +656,16 @@ Namespace Autodesk.AECC.Interop.Pipe
             MinPoint = New Double() {Math.Min(StartPoint.X, EndPoint.X), Math.Min(StartPoint.Y, EndPoint.Y), 0}
             MaxPoint = New Double() {Math.Max(StartPoint.X, EndPoint.X), Math.Max(StartPoint.Y, EndPoint.Y), 0}
         End Sub
+
+        ''' <summary>How the flow direction is set (1: by the user, start to end).</summary>
+        Public Property FlowDirectionMethod As Integer
+            Get
+                Return CInt(Num("flowdir"))
+            End Get
+            Set(value As Integer)
+                SetNum("flowdir", value)
+            End Set
+        End Property
     End Class
 
     ''' <summary>The structures or the pipes of one network.</summary>

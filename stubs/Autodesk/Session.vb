@@ -27,6 +27,14 @@ Namespace Autodesk.AutoCAD.Host
             Dim dir = Path.Combine(If(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "registry")), "CurrentUser", prefs.ToLower().Replace("\", "/"))
             symlink("aeccuinetwork" & Application.Version.ToString(2), Path.Combine(dir, "AeccUiNetwork" & Application.Version.ToString(2)))
             Plugin = Assembly.LoadFrom(pluginDll)
+            ' As the host does, the build's own libraries are found beside it, whatever version a
+            ' reference asks for (the forms' resources ask for System.Resources.Extensions 4.0.0.0).
+            Dim dll = Path.GetDirectoryName(Plugin.Location)
+            AddHandler AppDomain.CurrentDomain.AssemblyResolve,
+                Function(s, e)
+                    Dim f = Path.Combine(dll, New AssemblyName(e.Name).Name & ".dll")
+                    Return If(File.Exists(f), Assembly.LoadFrom(f), Nothing)
+                End Function
             For Each t In Plugin.GetExportedTypes().Where(Function(x) GetType(IExtensionApplication).IsAssignableFrom(x))
                 CType(Activator.CreateInstance(t), IExtensionApplication).Initialize()
             Next
