@@ -26,6 +26,11 @@ Namespace Autodesk.AutoCAD.Host
             ' Mono's file registry keeps key names in lower case: a link gives the key its name as on Windows.
             Dim dir = Path.Combine(If(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "registry")), "CurrentUser", prefs.ToLower().Replace("\", "/"))
             symlink("aeccuinetwork" & Application.Version.ToString(2), Path.Combine(dir, "AeccUiNetwork" & Application.Version.ToString(2)))
+            ' The libraries a plug-in brings are found beside it, whatever version is asked for.
+            AddHandler AppDomain.CurrentDomain.AssemblyResolve, Function(o, e)
+                                                                   Dim f = Path.Combine(Path.GetDirectoryName(pluginDll), New AssemblyName(e.Name).Name & ".dll")
+                                                                   Return If(File.Exists(f), Assembly.LoadFrom(f), Nothing)
+                                                               End Function
             Plugin = Assembly.LoadFrom(pluginDll)
             For Each t In Plugin.GetExportedTypes().Where(Function(x) GetType(IExtensionApplication).IsAssignableFrom(x))
                 CType(Activator.CreateInstance(t), IExtensionApplication).Initialize()
