@@ -1,5 +1,6 @@
 ' Test helpers: a session of the host stand-in on a copy of the sample drawing, with scripted input.
 Imports System.IO
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Autodesk.AutoCAD.Host
 Imports Xunit
@@ -41,6 +42,20 @@ Public Class Host
 
     Public Function Node(handle As String) As XElement
         Return Drawing.Current.Find(handle)
+    End Function
+
+    ''' <summary>A member of a plug-in object (a Type for a module's), whatever its access: calls the
+    ''' method of that name with the arguments, else reads the field or property (a field is first
+    ''' set when one argument is given).</summary>
+    Public Shared Function Member(o As Object, name As String, ParamArray args As Object()) As Object
+        Const F = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim t = If(TypeOf o Is Type, CType(o, Type), o.GetType())
+        If TypeOf o Is Type Then o = Nothing
+        Dim m = t.GetMethod(name, F)
+        If m IsNot Nothing Then Return m.Invoke(o, args)
+        Dim fi = t.GetField(name, F)
+        If fi IsNot Nothing AndAlso args.Length = 1 Then fi.SetValue(o, args(0))
+        Return If(fi IsNot Nothing, fi.GetValue(o), t.GetProperty(name, F).GetValue(o))
     End Function
 
     ''' <summary>Answers the next dialogs that open: each action gets the active form, in order.</summary>

@@ -440,7 +440,7 @@ Partial Public Class C3DCALC
     Private Sub RelerParâmetrosToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RelerParâmetrosToolStripMenuItem1.Click
         PROCESSA_EVENTOS = False
         ' Every parameter the reload can change is saved in one undo step before the reset.
-        save_to_undo("N_EQ, COEF_C, CTR, PINI, PFIM, GAMA, K1, K2, TINF, TTRAT, QMIN, TC, TR, N_MANNING, VMAX, Q, VMIN, LAMMAX, DEGMAX, COBRIMENTO, PRFMAX, ALT_ESC_MAN, OFFSET")
+        save_to_undo("N_EQ, COEF_C, CTR, PINI, PFIM, GAMA, K1, K2, TINF, TTRAT, QMIN, TC, TR, DECLMIN, g, VMAX, Q, VMIN, LAMMAX, DEGMAX, COBRIMENTO, PRFMAX, ALT_ESC_MAN, OFFSET")
         reseta_variaveis()
         ' Rain equations are reread only in mode 1.
         If CURRENT_CALC_MODE = 1 Then

@@ -43,7 +43,7 @@ Partial Class C3DCALC
         Dim TODAS As String = ""
         For Each COL As DataGridViewColumn In DataGridView1.Columns
             TODAS &= ", " & COL.Name.Substring(1)
-            COL.CellTemplate.Style.Format = GPPS(INIFILE, "FORMATO", COL.Name, COL.DefaultCellStyle.Format)
+            COL.DefaultCellStyle.Format = GPPS(INIFILE, "FORMATO", COL.Name, COL.DefaultCellStyle.Format)
         Next
         DREN_COLS = GPPS(INIFILE, "PLAN", "DREN_COLS", TODAS.Substring(2))
         RALROVO_COLS = GPPS(INIFILE, "PLAN", "RALROVO_COLS", TODAS.Substring(2))

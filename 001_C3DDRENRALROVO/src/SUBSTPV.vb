@@ -77,6 +77,12 @@ Public Class SUBSTPV
         Me.Close()
     End Sub
 
+    Private Sub SUBSTPV_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Under Mono a closed dialog loses its handles, and a tree without one forgets the selection
+        ' the callers read: the tree leaves the form first.
+        Controls.Remove(TREELISTA)
+    End Sub
+
     Private Sub TREELISTA_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TREELISTA.AfterSelect
         ' Only size nodes are recognized, by image key. Keep the keys spelled with this exact
         ' case, because this comparison is case-sensitive while ImageList lookup is not.

@@ -26,15 +26,12 @@ Namespace Autodesk.AutoCAD.Host
             ' Mono's file registry keeps key names in lower case: a link gives the key its name as on Windows.
             Dim dir = Path.Combine(If(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "registry")), "CurrentUser", prefs.ToLower().Replace("\", "/"))
             symlink("aeccuinetwork" & Application.Version.ToString(2), Path.Combine(dir, "AeccUiNetwork" & Application.Version.ToString(2)))
+            ' The libraries a plug-in brings are found beside it, whatever version is asked for.
+            AddHandler AppDomain.CurrentDomain.AssemblyResolve, Function(o, e)
+                                                                   Dim f = Path.Combine(Path.GetDirectoryName(pluginDll), New AssemblyName(e.Name).Name & ".dll")
+                                                                   Return If(File.Exists(f), Assembly.LoadFrom(f), Nothing)
+                                                               End Function
             Plugin = Assembly.LoadFrom(pluginDll)
-            ' As the host does, the build's own libraries are found beside it, whatever version a
-            ' reference asks for (the forms' resources ask for System.Resources.Extensions 4.0.0.0).
-            Dim dll = Path.GetDirectoryName(Plugin.Location)
-            AddHandler AppDomain.CurrentDomain.AssemblyResolve,
-                Function(s, e)
-                    Dim f = Path.Combine(dll, New AssemblyName(e.Name).Name & ".dll")
-                    Return If(File.Exists(f), Assembly.LoadFrom(f), Nothing)
-                End Function
             For Each t In Plugin.GetExportedTypes().Where(Function(x) GetType(IExtensionApplication).IsAssignableFrom(x))
                 CType(Activator.CreateInstance(t), IExtensionApplication).Initialize()
             Next

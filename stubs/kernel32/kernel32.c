@@ -84,6 +84,14 @@ static int line(const char *s, const char **next, const char **ns, const char **
     return 2;
 }
 
+/* The length the caller cuts its buffer to: in characters, as Mono hands the UTF-8 text back. */
+static int chars(const char *s, int n)
+{
+    int c = 0;
+    while (n--) c += (*s++ & 0xC0) != 0x80;
+    return c;
+}
+
 int GetPrivateProfileStringA(const char *sec, const char *key, const char *def,
                              char *buf, int size, const char *file)
 {
@@ -123,7 +131,7 @@ int GetPrivateProfileStringA(const char *sec, const char *key, const char *def,
     memcpy(buf, vs, n);
     buf[n] = 0;
     free(data);
-    return n;
+    return chars(buf, n);
 }
 
 int WritePrivateProfileStringA(const char *sec, const char *key, const char *val, const char *file)
