@@ -75,12 +75,18 @@ Public Class CalcTests
         ' V real 0.60 m/s under VMIN is red and listed; clicking a listed error selects its row,
         ' and the preview draws the selected pipe.
         Assert.Equal(Color.Red, G.Item("DVREAL", 0).Style.ForeColor)
+        Dim desenho = Function()
+                          Dim b As Bitmap = CType(M("PictureBox1"), PictureBox).Image
+                          Return Enumerable.Range(0, b.Width).Any(Function(x) b.GetPixel(x, b.Height \ 2).A > 0)
+                      End Function
+        G.ClearSelection()
+        G.Rows(4).Selected = True
+        Assert.False(desenho())
         Dim erro = G(3).Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("LINHA").Value) = 0)
         erro.Selected = True
         M("DataGridView3_CellClick", Nothing, New DataGridViewCellEventArgs(0, erro.Index))
         Assert.Equal(0, G.SelectedRows(0).Index)
-        Dim b As Bitmap = CType(M("PictureBox1"), PictureBox).Image
-        Assert.Contains(Enumerable.Range(0, b.Width).Select(Function(x) b.GetPixel(x, b.Height \ 2).A), Function(a) a > 0)
+        Assert.True(desenho())
 
         Assert.Contains("<Drenagem>: Esgoto", Abre(h, "25", "Esgoto"))
         Assert.Equal(90, V("DSEXT", 2))
@@ -305,6 +311,7 @@ Public Class CalcTests
         Dim h As New Host
         Abre(h, "25", "Drenagem")
         P("COEF_C").Value = 0.7
+        M("LCOEFR", CObj(New Object() {"DREN_4_COEF_RETARDO", New Double() {0, 1, 0}, New Double() {300, 0.8, 0}}))
         M("botao_aplica_Click", Nothing, EventArgs.Empty)
         Assert.Empty(h.Node("1D").Elements("xdata"))
         Assert.False(CType(M("botao_aplica"), Button).Enabled)
@@ -312,7 +319,8 @@ Public Class CalcTests
         M("set_network_xdata")
         Assert.DoesNotContain("Tipo de cálculo", Abre(h, "25"))
         Assert.Equal(0.7, M("COEF_C"))
-        Assert.Equal(1.0, M("LCOEFR")(1)(1))
+        Assert.Equal(0.8, M("LCOEFR")(2)(1))
+        Assert.Equal(0.8, V("DCOEFR", 2))
         ' Part substitution with its data, then the numbering.
         Dim md = Modulo(h), pl = Host.Member(md, "PARTLIST"), tubos As Array = M("LTUBO")
         Dim tubo = Host.Member(md, "subst_tb", tubos(1), pl.Item(2).Guid, Host.Member(md, "NET"), pl.Item(2).SizeFilters.Item(3))
