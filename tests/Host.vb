@@ -1,6 +1,5 @@
 ' Test helpers: a session of the host stand-in on a copy of the sample drawing, with scripted input.
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Autodesk.AutoCAD.Host
 Imports Xunit
@@ -44,20 +43,6 @@ Public Class Host
         Return Drawing.Current.Find(handle)
     End Function
 
-    ''' <summary>A member of a plug-in object (a Type for a module's), whatever its access: calls the
-    ''' method of that name with the arguments, else reads the field or property (a field is first
-    ''' set when one argument is given).</summary>
-    Public Shared Function Member(o As Object, name As String, ParamArray args As Object()) As Object
-        Const F = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim t = If(TypeOf o Is Type, CType(o, Type), o.GetType())
-        If TypeOf o Is Type Then o = Nothing
-        Dim m = t.GetMethod(name, F)
-        If m IsNot Nothing Then Return m.Invoke(o, args)
-        Dim fi = t.GetField(name, F)
-        If fi IsNot Nothing AndAlso args.Length = 1 Then fi.SetValue(o, args(0))
-        Return If(fi IsNot Nothing, fi.GetValue(o), t.GetProperty(name, F).GetValue(o))
-    End Function
-
     ''' <summary>Answers the next dialogs that open: each action gets the active form, in order.</summary>
     Public Shared Sub OnDialogs(ParamArray actions As Action(Of Form)())
         Dim pending As New Queue(Of Action(Of Form))(actions)
@@ -70,4 +55,18 @@ Public Class Host
             End Sub
         AddHandler Application.Idle, h
     End Sub
+
+    ''' <summary>A member of a plug-in object (a Type for a module's), whatever its access: calls the
+    ''' method of that name with the arguments, else reads the field or property (a field is first
+    ''' set when one argument is given).</summary>
+    Public Shared Function Member(o As Object, name As String, ParamArray args As Object()) As Object
+        Const F = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
+        Dim t = If(TypeOf o Is Type, CType(o, Type), o.GetType())
+        If TypeOf o Is Type Then o = Nothing
+        Dim m = t.GetMethod(name, F)
+        If m IsNot Nothing Then Return m.Invoke(o, args)
+        Dim fi = t.GetField(name, F)
+        If fi IsNot Nothing AndAlso args.Length = 1 Then fi.SetValue(o, args(0))
+        Return If(fi IsNot Nothing, fi.GetValue(o), t.GetProperty(name, F).GetValue(o))
+    End Function
 End Class

@@ -22,8 +22,8 @@ Partial Public Class C3DCALC
 			Dim novo_tipo As New PFSF
 			' The selected node must be a size leaf: its parent's Tag is the family index into
 			' PARTLIST and its own Tag is the size filter index.
-			novo_tipo.PF = CType(dialogo.TREELISTA.SelectedNode.Parent.Tag, Integer)
-			novo_tipo.SF = CType(dialogo.TREELISTA.SelectedNode.Tag, Integer)
+			novo_tipo.PF = CType(dialogo.ESCOLHIDO.Parent.Tag, Integer)
+			novo_tipo.SF = CType(dialogo.ESCOLHIDO.Tag, Integer)
 			novo_tipo.TIPO = GET_GID_PROP(PARTLIST.Item(novo_tipo.PF).Guid, "TIPO")
 			For Each linha As DataGridViewRow In DataGridView1.SelectedRows
 				LSTRUCTURE_TYPE(linha.Index) = novo_tipo
@@ -41,8 +41,8 @@ Partial Public Class C3DCALC
 			PROCESSA_EVENTOS = False
 			save_to_undo("LTB")
 			Dim pf As Integer, sf As Integer
-			pf = CType(dialogo.TREELISTA.SelectedNode.Parent.Tag, Integer)
-			sf = CType(dialogo.TREELISTA.SelectedNode.Tag, Integer)
+			pf = CType(dialogo.ESCOLHIDO.Parent.Tag, Integer)
+			sf = CType(dialogo.ESCOLHIDO.Tag, Integer)
 			Dim tipo As String
 			tipo = GET_GID_PROP(PARTLIST.Item(pf).Guid, "TIPO")
 			For Each linha As DataGridViewRow In DataGridView1.SelectedRows

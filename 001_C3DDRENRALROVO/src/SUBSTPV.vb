@@ -4,6 +4,8 @@ Imports C3DRENESG
 
 
 Public Class SUBSTPV
+    ' The chosen size node, read after the dialog closes: the tree may drop its selection with its window.
+    Public ESCOLHIDO As TreeNode
     Public Sub New(ByVal dom As AeccPipeNetworkDomain, ByVal PL As Autodesk.AECC.Interop.Pipe.AeccPartList)
         InitializeComponent()
         Dim Sett As Autodesk.AECC.Interop.Pipe.AeccPipeSettingsRoot
@@ -77,15 +79,10 @@ Public Class SUBSTPV
         Me.Close()
     End Sub
 
-    Private Sub SUBSTPV_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' Under Mono a closed dialog loses its handles, and a tree without one forgets the selection
-        ' the callers read: the tree leaves the form first.
-        Controls.Remove(TREELISTA)
-    End Sub
-
     Private Sub TREELISTA_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TREELISTA.AfterSelect
         ' Only size nodes are recognized, by image key. Keep the keys spelled with this exact
         ' case, because this comparison is case-sensitive while ImageList lookup is not.
         BTOK.Enabled = (e.Node.ImageKey = "PV.PNG") Or (e.Node.ImageKey = "TB.PNG")
+        ESCOLHIDO = e.Node
     End Sub
 End Class
