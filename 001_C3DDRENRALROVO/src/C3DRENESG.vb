@@ -620,8 +620,8 @@ final:
 
             ' The chosen node's grandparent Tag holds the families, keyed by the parent's Tag. The
             ' node's own Tag is the size-filter key.
-            Dim PARTFAmily As AeccPartFamily = frm.TREELISTA.SelectedNode.Parent.Parent.Tag.item(frm.TREELISTA.SelectedNode.Parent.Tag)
-            Dim PARTF As AeccPartSizeFilter = PARTFAmily.SizeFilters.Item(frm.TREELISTA.SelectedNode.Tag)
+            Dim PARTFAmily As AeccPartFamily = frm.ESCOLHIDO.Parent.Parent.Tag.item(frm.ESCOLHIDO.Parent.Tag)
+            Dim PARTF As AeccPartSizeFilter = PARTFAmily.SizeFilters.Item(frm.ESCOLHIDO.Tag)
             Dim GIDNEW As String = PARTFAmily.Guid
             Dim pmeter As New MyProgressMeter
             pmeter.seta_params(ss2.Count, H(8))
@@ -781,9 +781,9 @@ proximo:
             .SumpElevation = oldpv.SumpElevation
 
 
-            set_param_si(newpv, "COEFC", get_param_SI(oldpv, "COEFC", 0))
-            set_param_si(newpv, "COEFTC", get_param_SI(oldpv, "COEFTC", 0))
-            set_param_si(newpv, "CINI", get_param_SI(oldpv, "CINI", 0))
+            set_param_si(newpv, "CoefC", get_param_SI(oldpv, "CoefC", 0))
+            set_param_si(newpv, "CoefTC", get_param_SI(oldpv, "CoefTC", 0))
+            set_param_si(newpv, "CIni", get_param_SI(oldpv, "CIni", 0))
             set_param_si(newpv, "TbTp", get_param_SI(oldpv, "TbTp", 0))
 
             Try

@@ -590,8 +590,10 @@ Public Module COMANDOS
         PV_FIM = GET_LAST_PV(parte)
         If PV_FIM Is Nothing Then Exit Sub
 
-        Dim atual As Short
-        atual = get_param_SI(NET, "C3DRENESG_NUM", 1)
+        Dim atual As Short = 1
+        Dim NxData() As Short, XData() As Object
+        NET.GetXData("C3DRENESG_NUM", NxData, XData)
+        If NxData IsNot Nothing Then atual = XData(1)
 
         Dim num As Short
         Try
@@ -641,7 +643,7 @@ Public Module COMANDOS
             pass = PipeApp.ActiveDocument.PipeNetworks.Add(pass_0)
             PARTLIST = get_partlist2()
             Try
-                NET.ReferencePartList = PARTLIST
+                pass.ReferencePartList = PARTLIST
             Catch
 
             End Try

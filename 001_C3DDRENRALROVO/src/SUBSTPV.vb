@@ -4,6 +4,8 @@ Imports C3DRENESG
 
 
 Public Class SUBSTPV
+    ' The chosen size node, read after the dialog closes: the tree may drop its selection with its window.
+    Public ESCOLHIDO As TreeNode
     Public Sub New(ByVal dom As AeccPipeNetworkDomain, ByVal PL As Autodesk.AECC.Interop.Pipe.AeccPartList)
         InitializeComponent()
         Dim Sett As Autodesk.AECC.Interop.Pipe.AeccPipeSettingsRoot
@@ -81,5 +83,6 @@ Public Class SUBSTPV
         ' Only size nodes are recognized, by image key. Keep the keys spelled with this exact
         ' case, because this comparison is case-sensitive while ImageList lookup is not.
         BTOK.Enabled = (e.Node.ImageKey = "PV.PNG") Or (e.Node.ImageKey = "TB.PNG")
+        ESCOLHIDO = e.Node
     End Sub
 End Class
