@@ -43,6 +43,17 @@ Public Class Host
         Return Drawing.Current.Find(handle)
     End Function
 
+    ''' <summary>Runs a command that shows a message box, closing it; returns the box's text (Mono's form keeps it in msgbox_text).</summary>
+    Public Function RunToMessage(command As String, ParamArray answers As String()) As String
+        Dim text As String = Nothing
+        OnDialogs(Sub(f)
+                      text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+                      f.Close()
+                  End Sub)
+        Run(command, answers)
+        Return text
+    End Function
+
     ''' <summary>Answers the next dialogs that open: each action gets the active form, in order.</summary>
     Public Shared Sub OnDialogs(ParamArray actions As Action(Of Form)())
         Dim pending As New Queue(Of Action(Of Form))(actions)
