@@ -438,7 +438,10 @@ Partial Public Class C3DCALC
 
     Private Sub reescreve_nomes_tabela()
         Dim I As Integer
-        Dim PARAM_NUMERACAO_PV As Short = get_param_SI(NET, "C3DRENESG_NUM", 1)
+        Dim PARAM_NUMERACAO_PV As Short = 1
+        Dim NxData() As Short, XData() As Object
+        NET.GetXData("C3DRENESG_NUM", NxData, XData)
+        If NxData IsNot Nothing Then PARAM_NUMERACAO_PV = XData(1)
 
         For I = 0 To QTD
             DataGridView1.Rows(I).HeaderCell.Value = get_pv_name(I, PARAM_NUMERACAO_PV) + "->" + get_pv_name(LPOUT(I), PARAM_NUMERACAO_PV)
