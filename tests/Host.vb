@@ -8,7 +8,7 @@ Imports Xunit
 
 Public Class Host
     Public Shared ReadOnly Build As String = If(Environment.GetEnvironmentVariable("C3D_BUILD"), "2009")
-    Public Shared ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+    Public Shared ReadOnly Root As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(Host).Assembly.Location), "..", "..", "..", ".."))
     Public ReadOnly Session As Session
     Public ReadOnly DrawingFile As String
     Private ReadOnly out As New StringWriter
@@ -29,7 +29,9 @@ Public Class Host
     Public Function Run(command As String, ParamArray answers As String()) As String
         out.GetStringBuilder().Clear()
         CommandLine.Input = New StringReader(String.Join(vbLf, answers) & vbLf)
+        Failure = Nothing
         Assert.True(Session.Run(command), "unknown command " & command)
+        If Failure IsNot Nothing Then Throw New Exception("In a dialog: " & Failure.Message, Failure)
         Return out.ToString()
     End Function
 
@@ -43,6 +45,8 @@ Public Class Host
         Return Drawing.Current.Find(handle)
     End Function
 
+    Private Shared Failure As Exception
+
     ''' <summary>Answers the next dialogs that open: each action gets the active form, in order.</summary>
     Public Shared Sub OnDialogs(ParamArray actions As Action(Of Form)())
         Dim pending As New Queue(Of Action(Of Form))(actions)
@@ -50,7 +54,12 @@ Public Class Host
         h = Sub()
                 Dim f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
                 If f Is Nothing OrElse pending.Count = 0 Then Return
-                pending.Dequeue()(f)
+                Try
+                    pending.Dequeue()(f)
+                Catch ex As Exception
+                    If Failure Is Nothing Then Failure = ex
+                    f.Close()
+                End Try
                 If pending.Count = 0 Then RemoveHandler Application.Idle, h
             End Sub
         AddHandler Application.Idle, h

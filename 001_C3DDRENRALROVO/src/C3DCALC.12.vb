@@ -90,4 +90,146 @@ Partial Public Class C3DCALC
 
     End Sub
 
+#Region "Botões e menus da planilha"
+
+    Private Sub BOTAO_DESFAZER_Click(sender As System.Object, e As System.EventArgs) Handles BOTAO_DESFAZER.Click
+        ' O último instantâneo volta à planilha; o que ele substitui vai para a lista de refazer.
+        Dim L = UNDOLIST(UNDOLIST.Count)
+        UNDOLIST.Remove(UNDOLIST.Count)
+        REDOLIST.Add(do_undo_redo(L))
+        enable_undo_redo()
+        recalc_planilha()
+    End Sub
+
+    Private Sub BOTAO_REFAZER_Click(sender As System.Object, e As System.EventArgs) Handles BOTAO_REFAZER.Click
+        Dim L = REDOLIST(REDOLIST.Count)
+        REDOLIST.Remove(REDOLIST.Count)
+        UNDOLIST.Add(do_undo_redo(L))
+        enable_undo_redo()
+        recalc_planilha()
+    End Sub
+
+    Private Sub BT_NUMERA_Click(sender As System.Object, e As System.EventArgs) Handles BT_NUMERA.Click, NumerarARedeToolStripMenuItem1.Click
+        ' A rede é renumerada ao aplicar.
+        save_to_undo("RENUM")
+        RENUM = True
+        reescreve_nomes_tabela()
+    End Sub
+
+    Private Sub VerTodasToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles VerTodasToolStripMenuItem.Click
+        marcar_todas(True)
+    End Sub
+
+    Private Sub DesmarcarTodasToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles DesmarcarTodasToolStripMenuItem.Click
+        marcar_todas(False)
+    End Sub
+
+    Private Sub EscolherToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles EscolherToolStripMenuItem1.Click
+        Dim NCOL As New Colunas(DataGridView1, COLLSOFF)
+        NCOL.ShowDialog()
+        salva_estado_colunas()
+    End Sub
+
+    Private Sub SalvarEstadoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SalvarEstadoToolStripMenuItem.Click
+        salva_estado_colunas()
+        If CURRENT_CALC_MODE = 1 Then
+            WPPS("PLAN", "DREN_COLS", DREN_COLS)
+        Else
+            WPPS("PLAN", "RALROVO_COLS", RALROVO_COLS)
+        End If
+    End Sub
+
+    Private Sub EscolherEquaçãoDeChuvaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EscolherEquaçãoDeChuvaToolStripMenuItem.Click
+        Dim NEQ As New EQ_CHUVA(DT_EQ)
+        If NEQ.ShowDialog() = Windows.Forms.DialogResult.OK And NEQ.escolhido <> -1 Then
+            save_to_undo("N_EQ")
+            seta_var("N_EQ", NEQ.escolhido)
+            popula_variaveis()
+            recalc_planilha()
+        End If
+    End Sub
+
+    Private Sub MN_OPCOES_Click(sender As System.Object, e As System.EventArgs) Handles MN_OPCOES.Click
+        Dim NOP As New OPCOES
+        NOP.ShowDialog()
+        set_options()
+        WPPS("PLAN", "CURRLANG", CURRLANG)
+        WPPS("OPCOES", "QTDERROS", QTDERROS)
+        WPPS("OPCOES", "CORRIGEDPROF", CORRIGEDPROF)
+        WPPS("OPCOES", "ALINHAGERATRIZ", ALINHAGERATRIZ)
+        WPPS("OPCOES", "AUTOCORRIGEDECL", AUTOCORRIGEDECL)
+        recalc_planilha()
+    End Sub
+
+    Private Sub OP_AUTOCORRIGE_Click(sender As System.Object, e As System.EventArgs) Handles OP_AUTOCORRIGE.Click
+        AUTOCORRIGEDECL = Not AUTOCORRIGEDECL
+        set_options()
+        recalc_planilha()
+    End Sub
+
+    Private Sub OP_AUTODN_Click(sender As System.Object, e As System.EventArgs) Handles OP_AUTODN.Click
+        CORRIGEDPROF = Not CORRIGEDPROF
+        set_options()
+        recalc_planilha()
+    End Sub
+
+    Private Sub OP_GERATRIZ_Click(sender As System.Object, e As System.EventArgs) Handles OP_GERATRIZ.Click
+        ALINHAGERATRIZ = Not ALINHAGERATRIZ
+        set_options()
+        recalc_planilha()
+    End Sub
+
+    Private Sub EliminarInversõesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EliminarInversõesToolStripMenuItem.Click
+        save_to_undo("DCFM,DCD")
+        ' Como em auto_corrigedecl: a cota de jusante que dá a declividade mínima.
+        For i = 0 To QTD
+            get_lin_values(i)
+            If inc < 0 Then define_cota_jusante(i, cfm - (DECLMIN) * ext - 0.001)
+        Next
+        recalc_planilha()
+    End Sub
+
+    Private Sub EsconderIníciosDeTrechoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EsconderIníciosDeTrechoToolStripMenuItem.Click
+        ' Uma linha oculta não pode ter a célula atual.
+        DataGridView1.CurrentCell = Nothing
+        For i = 0 To QTD
+            If LPIN(i) Is Nothing Then DataGridView1.Rows(i).Visible = False
+        Next
+        colore_visible()
+    End Sub
+
+    Private Sub MostrarTudoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MostrarTudoToolStripMenuItem.Click
+        For Each R As DataGridViewRow In DataGridView1.Rows
+            R.Visible = True
+        Next
+        colore_visible()
+    End Sub
+
+    Private Sub SalvarDwgToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SalvarDwgToolStripMenuItem.Click
+        AcadApp.ActiveDocument.Save()
+    End Sub
+
+    Private Sub botao_minimiza_Click(sender As System.Object, e As System.EventArgs) Handles botao_minimiza.Click
+        WindowState = FormWindowState.Minimized
+    End Sub
+
+    Private Sub botao_recarregar_Click(sender As System.Object, e As System.EventArgs) Handles botao_recarregar.Click
+        get_planilha()
+        recalc_planilha()
+    End Sub
+
+    Private Sub botao_zoom_Click(sender As System.Object, e As System.EventArgs) Handles botao_zoom.Click
+        zomm_to()
+    End Sub
+
+    Private Sub botao_zoomais_Click(sender As System.Object, e As System.EventArgs) Handles botao_zoomais.Click
+        AcadApp.ZoomScaled(2, Autodesk.AutoCAD.Interop.Common.AcZoomScaleType.acZoomScaledRelative)
+    End Sub
+
+    Private Sub botao_zoommenos_Click(sender As System.Object, e As System.EventArgs) Handles botao_zoommenos.Click
+        AcadApp.ZoomScaled(0.5, Autodesk.AutoCAD.Interop.Common.AcZoomScaleType.acZoomScaledRelative)
+    End Sub
+
+#End Region
+
 End Class

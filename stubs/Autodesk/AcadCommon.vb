@@ -5,6 +5,12 @@ Imports Autodesk.AutoCAD.Host
 
 Namespace Autodesk.AutoCAD.Interop.Common
 
+    Public Enum AcZoomScaleType
+        acZoomScaledAbsolute = 0
+        acZoomScaledRelative = 1
+        acZoomScaledRelativePSpace = 2
+    End Enum
+
     Public Interface IAcadObject
         ReadOnly Property Handle As String
         ReadOnly Property ObjectName As String

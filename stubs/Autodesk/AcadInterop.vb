@@ -21,8 +21,8 @@ Namespace Autodesk.AutoCAD.Interop
             CommandLine.Write(String.Format("{0}Zoom: ({1}, {2}) - ({3}, {4})", vbLf, LowerLeft(0), LowerLeft(1), UpperRight(0), UpperRight(1)))
         End Sub
 
-        Public Sub ZoomScaled(Scale As Double, ScaleType As Integer)
-            CommandLine.Write(vbLf & "Zoom: " & Scale & If(ScaleType = 1, "X", ""))
+        Public Sub ZoomScaled(Scale As Double, ScaleType As AcZoomScaleType)
+            CommandLine.Write(vbLf & "Zoom: " & Scale & If(ScaleType = AcZoomScaleType.acZoomScaledRelative, "X", ""))
         End Sub
     End Class
 
