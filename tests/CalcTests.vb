@@ -341,4 +341,114 @@ Public Class CalcTests
         Assert.Contains("Esgoto sanitário", calc.Text)
         Assert.Equal(200, M("PINI"))
     End Sub
+    ''' <summary>Clicks a control of the sheet through its Click event, as the user does.</summary>
+    Private Sub Aperta(item As String)
+        Dim c = M(item)
+        If TypeOf c Is ToolStripItem Then c.PerformClick() Else Host.Member(c, "OnClick", EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub Undo_redo_and_numbering_of_the_sheet()
+        Dim h As New Host
+        Autodesk.AutoCAD.Host.Drawing.Current.ByHandle("1D").SetXData(New Short() {1001, 1070}, New Object() {"C3DRENESG_NUM", 10})
+        Abre(h, "25", "Drenagem")
+        Dim antes = V("DCFM", 1)
+        G.Item("DPRFM", 1).Value = 2.0
+        Dim depois = V("DCFM", 1)
+        Aperta("BOTAO_DESFAZER")
+        Assert.Equal(antes, V("DCFM", 1))
+        Assert.False(M("BOTAO_DESFAZER").Enabled)
+        Aperta("BOTAO_REFAZER")
+        Assert.Equal(depois, V("DCFM", 1))
+        Assert.Equal({"1", "0"}, {M("ul").Text, M("rl").Text})
+        ' Numbered on apply from the network's start number; undone like any edit.
+        Aperta("NumerarARedeToolStripMenuItem1")
+        Assert.True(M("RENUM"))
+        Assert.StartsWith("PoçodevisitaRede 1-10->PoçodevisitaRede 1-", G.Rows(0).HeaderCell.Value)
+        Aperta("BOTAO_DESFAZER")
+        Assert.False(M("RENUM"))
+        Assert.StartsWith("PoçodevisitaRede 1-PV-E->", G.Rows(0).HeaderCell.Value)
+        Aperta("BT_NUMERA")
+        Assert.True(M("RENUM"))
+    End Sub
+
+    <Fact>
+    Public Sub Column_menus_and_options_are_applied_and_saved_and_the_rain_equation_is_chosen()
+        Dim h As New Host
+        Dim ini = Path.Combine(Path.GetDirectoryName(h.Session.Plugin.Location), "C3D_DREN_RALROVO.INI")
+        Dim texto = File.ReadAllText(ini)
+        Try
+            Abre(h, "25", "Drenagem")
+            Aperta("DesmarcarTodasToolStripMenuItem")
+            Assert.False(G.Columns("DEXT").Visible)
+            Aperta("VerTodasToolStripMenuItem")
+            Assert.True(G.Columns("DEXT").Visible)
+            Assert.False(G.Columns("DTT").Visible)
+            ' Colunas: DEXT hidden, then the state saved under the key the sheet reads.
+            Host.OnDialogs(Sub(f)
+                               CType(Host.Member(f, "DataGridView3"), DataGridView).Rows.Cast(Of DataGridViewRow).First(Function(r) r.HeaderCell.Value = "DEXT").Cells("VISIVEL").Value = False
+                               f.Close()
+                           End Sub)
+            Aperta("EscolherToolStripMenuItem1")
+            Assert.False(G.Columns("DEXT").Visible)
+            Aperta("SalvarEstadoToolStripMenuItem")
+            Dim cols = System.Text.RegularExpressions.Regex.Match(File.ReadAllText(ini), "DREN_COLS=(.*)").Groups(1).Value.Trim().Split({", "}, 0)
+            Assert.Contains("CFM", cols)
+            Assert.DoesNotContain("EXT", cols)
+            ' The status-bar options toggle, relabel and recalculate.
+            For Each t In {"OP_AUTOCORRIGE=AUTOCORRIGEDECL", "OP_AUTODN=CORRIGEDPROF", "OP_GERATRIZ=ALINHAGERATRIZ"}
+                Dim o = t.Split("="c), antes = Host.Member(Modulo(h), o(1)), rotulo = M(o(0)).Text
+                Aperta(o(0))
+                Assert.NotEqual(antes, Host.Member(Modulo(h), o(1)))
+                Assert.NotEqual(rotulo, M(o(0)).Text)
+            Next
+            ' OPCOES: the options written to the INI keys they are read from.
+            Host.OnDialogs(Sub(f)
+                               Host.Member(f, "CHK_AUTO").Checked = Not Host.Member(f, "CHK_AUTO").Checked
+                               f.Close()
+                           End Sub)
+            Aperta("MN_OPCOES")
+            Assert.Contains("AUTOCORRIGEDECL=" & Host.Member(Modulo(h), "AUTOCORRIGEDECL").ToString(), File.ReadAllText(ini))
+            ' EQ_CHUVA: the last equation chosen, one undo point.
+            Host.OnDialogs(Sub(f)
+                               Dim d As DataGridView = Host.Member(f, "DTGV_EQ")
+                               d.ClearSelection()
+                               d.Rows(d.RowCount - 1).Selected = True
+                               Host.Member(f, "BT_OK").PerformClick()
+                           End Sub)
+            Aperta("EscolherEquaçãoDeChuvaToolStripMenuItem")
+            Assert.Equal(2, M("N_EQ"))
+            Assert.Equal(1, CType(M("UNDOLIST"), Collection).Count)
+        Finally
+            File.WriteAllText(ini, texto)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Rows_and_drawing_buttons_of_the_sheet()
+        Dim h As New Host
+        Abre(h, "25", "Drenagem")
+        ' Inversions: the downstream invert that gives DECLMIN.
+        G.Item("DINCTB", 2).Value = -0.01
+        Aperta("EliminarInversõesToolStripMenuItem")
+        Assert.Equal(M("DECLMIN") + 0.001 / 30, V("DINCTB", 2), 6)
+        ' Head pipes (T-4, T-1) hidden, then every row shown.
+        Aperta("EsconderIníciosDeTrechoToolStripMenuItem")
+        Assert.Equal({False, False, True, True, True}, G.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Visible))
+        Aperta("MostrarTudoToolStripMenuItem")
+        Assert.True(G.Rows.Cast(Of DataGridViewRow).All(Function(r) r.Visible))
+        ' Reloaded from the drawing, saved, zoomed, minimized.
+        h.Node("24").@sump = "95.5"
+        Aperta("botao_recarregar")
+        Assert.Equal(95.5, V("DCFM", 0))
+        Aperta("SalvarDwgToolStripMenuItem")
+        Assert.Contains("sump=""95.5""", File.ReadAllText(h.DrawingFile))
+        G.ClearSelection()
+        G.Rows(1).Selected = True
+        For Each b In {"botao_zoom", "botao_zoomais", "botao_zoommenos", "botao_minimiza"}
+            Aperta(b)
+        Next
+        Assert.Matches("Zoom: \(-5, 35\) - \(55, 65\)\s+Zoom: 2X\s+Zoom: 0.5X", h.Printed)
+        Assert.Equal(FormWindowState.Minimized, calc.WindowState)
+    End Sub
 End Class

@@ -92,19 +92,13 @@ Partial Public Class C3DCALC
 
 #Region "Botões e menus da planilha"
 
-    Private Sub BOTAO_DESFAZER_Click(sender As System.Object, e As System.EventArgs) Handles BOTAO_DESFAZER.Click
-        ' O último instantâneo volta à planilha; o que ele substitui vai para a lista de refazer.
-        Dim L = UNDOLIST(UNDOLIST.Count)
-        UNDOLIST.Remove(UNDOLIST.Count)
-        REDOLIST.Add(do_undo_redo(L))
-        enable_undo_redo()
-        recalc_planilha()
-    End Sub
-
-    Private Sub BOTAO_REFAZER_Click(sender As System.Object, e As System.EventArgs) Handles BOTAO_REFAZER.Click
-        Dim L = REDOLIST(REDOLIST.Count)
-        REDOLIST.Remove(REDOLIST.Count)
-        UNDOLIST.Add(do_undo_redo(L))
+    Private Sub BOTAO_DESFAZER_Click(sender As System.Object, e As System.EventArgs) Handles BOTAO_DESFAZER.Click, BOTAO_REFAZER.Click
+        ' O último instantâneo de uma lista volta à planilha; o que ele substitui vai para a outra.
+        Dim DE, PARA As Collection
+        If sender Is BOTAO_DESFAZER Then DE = UNDOLIST : PARA = REDOLIST Else DE = REDOLIST : PARA = UNDOLIST
+        Dim L = DE(DE.Count)
+        DE.Remove(DE.Count)
+        PARA.Add(do_undo_redo(L))
         enable_undo_redo()
         recalc_planilha()
     End Sub
@@ -142,6 +136,7 @@ Partial Public Class C3DCALC
     Private Sub EscolherEquaçãoDeChuvaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EscolherEquaçãoDeChuvaToolStripMenuItem.Click
         Dim NEQ As New EQ_CHUVA(DT_EQ)
         If NEQ.ShowDialog() = Windows.Forms.DialogResult.OK And NEQ.escolhido <> -1 Then
+            PROCESSA_EVENTOS = False
             save_to_undo("N_EQ")
             seta_var("N_EQ", NEQ.escolhido)
             popula_variaveis()
@@ -152,6 +147,7 @@ Partial Public Class C3DCALC
     Private Sub MN_OPCOES_Click(sender As System.Object, e As System.EventArgs) Handles MN_OPCOES.Click
         Dim NOP As New OPCOES
         NOP.ShowDialog()
+        PROCESSA_EVENTOS = False
         set_options()
         WPPS("PLAN", "CURRLANG", CURRLANG)
         WPPS("OPCOES", "QTDERROS", QTDERROS)
@@ -161,25 +157,17 @@ Partial Public Class C3DCALC
         recalc_planilha()
     End Sub
 
-    Private Sub OP_AUTOCORRIGE_Click(sender As System.Object, e As System.EventArgs) Handles OP_AUTOCORRIGE.Click
-        AUTOCORRIGEDECL = Not AUTOCORRIGEDECL
-        set_options()
-        recalc_planilha()
-    End Sub
-
-    Private Sub OP_AUTODN_Click(sender As System.Object, e As System.EventArgs) Handles OP_AUTODN.Click
-        CORRIGEDPROF = Not CORRIGEDPROF
-        set_options()
-        recalc_planilha()
-    End Sub
-
-    Private Sub OP_GERATRIZ_Click(sender As System.Object, e As System.EventArgs) Handles OP_GERATRIZ.Click
-        ALINHAGERATRIZ = Not ALINHAGERATRIZ
+    Private Sub OP_AUTOCORRIGE_Click(sender As System.Object, e As System.EventArgs) Handles OP_AUTOCORRIGE.Click, OP_AUTODN.Click, OP_GERATRIZ.Click
+        PROCESSA_EVENTOS = False
+        If sender Is OP_AUTOCORRIGE Then AUTOCORRIGEDECL = Not AUTOCORRIGEDECL
+        If sender Is OP_AUTODN Then CORRIGEDPROF = Not CORRIGEDPROF
+        If sender Is OP_GERATRIZ Then ALINHAGERATRIZ = Not ALINHAGERATRIZ
         set_options()
         recalc_planilha()
     End Sub
 
     Private Sub EliminarInversõesToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EliminarInversõesToolStripMenuItem.Click
+        PROCESSA_EVENTOS = False
         save_to_undo("DCFM,DCD")
         ' Como em auto_corrigedecl: a cota de jusante que dá a declividade mínima.
         For i = 0 To QTD
@@ -214,6 +202,7 @@ Partial Public Class C3DCALC
     End Sub
 
     Private Sub botao_recarregar_Click(sender As System.Object, e As System.EventArgs) Handles botao_recarregar.Click
+        PROCESSA_EVENTOS = False
         get_planilha()
         recalc_planilha()
     End Sub

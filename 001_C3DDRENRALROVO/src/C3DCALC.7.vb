@@ -308,7 +308,8 @@ Partial Public Class C3DCALC
 
     Private Sub salva_estado_colunas()
         Dim DRENLAY_OFF_COLS As String = ""
-        Dim LASTCOLUMN As DataGridViewColumn = DataGridView1.Columns.GetLastColumn(DataGridViewElementStates.Visible, DataGridViewElementStates.None)
+        ' The visible column shown last (Mono's Columns.GetLastColumn always gives Nothing).
+        Dim LASTCOLUMN As DataGridViewColumn = DataGridView1.Columns.Cast(Of DataGridViewColumn).Where(Function(C) C.Visible).OrderBy(Function(C) C.DisplayIndex).LastOrDefault()
 
         If LASTCOLUMN IsNot Nothing Then
             Dim LC(LASTCOLUMN.DisplayIndex) As String
