@@ -1,2 +1,0 @@
-Namespace Autodesk.AutoCAD.Runtime
-End Namespace
