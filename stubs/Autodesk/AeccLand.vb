@@ -132,26 +132,10 @@ Namespace Autodesk.AECC.Interop.Land
     End Class
 
     Public Class AeccSurfaces
-        Implements IEnumerable
+        Inherits ElementList(Of AeccSurface)
 
-        ''' <summary>A surface by name or index; throws on an unknown name.</summary>
-        Default Public ReadOnly Property Item(Index As Object) As AeccSurface
-            Get
-                Dim all = Drawing.Current.Root.Elements("surface").ToList()
-                Dim e = If(TypeOf Index Is String, all.FirstOrDefault(Function(s) s.@name = CStr(Index)), all.ElementAtOrDefault(CInt(Index)))
-                If e Is Nothing Then Throw New ArgumentException("Surface not found: " & CStr(Index))
-                Return Drawing.Wrap(e)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Drawing.Current.Root.Elements("surface").Count
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Drawing.Current.Root.Elements("surface").Select(Function(e) Drawing.Wrap(e)).ToList().GetEnumerator()
+        Protected Overrides Function All() As List(Of AeccSurface)
+            Return Drawing.Current.Root.Elements("surface").Select(Function(e) CType(Drawing.Wrap(e), AeccSurface)).ToList()
         End Function
     End Class
 

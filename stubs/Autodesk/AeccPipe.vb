@@ -156,25 +156,15 @@ Namespace Autodesk.AECC.Interop.Pipe
     End Class
 
     Public Class AeccPartSizeFilters
-        Implements IEnumerable
+        Inherits ElementList(Of AeccPartSizeFilter)
         Private ReadOnly family As XElement
 
         Public Sub New(family As XElement)
             Me.family = family
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return family.Elements("size").Count
-            End Get
-        End Property
-
-        Public Function Item(Index As Object) As AeccPartSizeFilter
-            Return New AeccPartSizeFilter(family.Elements("size")(CInt(Index)))
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return family.Elements("size").Select(Function(e) New AeccPartSizeFilter(e)).GetEnumerator()
+        Protected Overrides Function All() As List(Of AeccPartSizeFilter)
+            Return family.Elements("size").Select(Function(e) New AeccPartSizeFilter(e)).ToList()
         End Function
     End Class
 
@@ -216,7 +206,7 @@ Namespace Autodesk.AECC.Interop.Pipe
     End Class
 
     Public Class AeccPartList
-        Implements IEnumerable
+        Inherits ElementList(Of AeccPartFamily)
         Friend ReadOnly Node As XElement
 
         Public Sub New(node As XElement)
@@ -229,38 +219,16 @@ Namespace Autodesk.AECC.Interop.Pipe
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Node.Elements("family").Count
-            End Get
-        End Property
-
-        Public Function Item(Index As Object) As AeccPartFamily
-            Return New AeccPartFamily(Node.Elements("family")(CInt(Index)))
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Node.Elements("family").Select(Function(e) New AeccPartFamily(e)).GetEnumerator()
+        Protected Overrides Function All() As List(Of AeccPartFamily)
+            Return Node.Elements("family").Select(Function(e) New AeccPartFamily(e)).ToList()
         End Function
     End Class
 
     Public Class AeccPartLists
-        Implements IEnumerable
+        Inherits ElementList(Of AeccPartList)
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Drawing.Current.Root.Elements("partlist").Count
-            End Get
-        End Property
-
-        Public Function Item(Index As Object) As AeccPartList
-            Dim e = Drawing.Current.Root.Elements("partlist").ElementAtOrDefault(CInt(Index))
-            If e Is Nothing Then Throw New ArgumentException("Part list not found: " & CStr(Index))
-            Return New AeccPartList(e)
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Drawing.Current.Root.Elements("partlist").Select(Function(e) New AeccPartList(e)).GetEnumerator()
+        Protected Overrides Function All() As List(Of AeccPartList)
+            Return Drawing.Current.Root.Elements("partlist").Select(Function(e) New AeccPartList(e)).ToList()
         End Function
     End Class
 
@@ -283,25 +251,15 @@ Namespace Autodesk.AECC.Interop.Pipe
     End Class
 
     Public Class AeccStyles
-        Implements IEnumerable
+        Inherits ElementList(Of AeccStyle)
         Private ReadOnly kind As String
 
         Public Sub New(kind As String)
             Me.kind = kind
         End Sub
 
-        Private Function All() As IEnumerable(Of AeccStyle)
-            Return Drawing.Current.Root.Elements("style").Where(Function(e) e.@kind = kind).Select(Function(e) New AeccStyle(e.@name))
-        End Function
-
-        Public Function Item(Index As Object) As AeccStyle
-            Dim s = If(TypeOf Index Is String, All().FirstOrDefault(Function(x) x.Name = CStr(Index)), All().ElementAtOrDefault(CInt(Index)))
-            If s Is Nothing Then Throw New ArgumentException("Style not found: " & CStr(Index))
-            Return s
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return All().GetEnumerator()
+        Protected Overrides Function All() As List(Of AeccStyle)
+            Return Drawing.Current.Root.Elements("style").Where(Function(e) e.@kind = kind).Select(Function(e) New AeccStyle(e.@name)).ToList()
         End Function
     End Class
 
@@ -344,30 +302,20 @@ Namespace Autodesk.AECC.Interop.Pipe
     End Class
 
     Public Class AeccLabels
-        Implements IEnumerable
+        Inherits ElementList(Of AcadObject)
         Private ReadOnly part As String
 
         Public Sub New(part As String)
             Me.part = part
         End Sub
 
-        Private Function All() As List(Of XElement)
-            Return Drawing.Current.Root.Elements("label").Where(Function(e) e.@part = part).ToList()
+        Protected Overrides Function All() As List(Of AcadObject)
+            Return Drawing.Current.Root.Elements("label").Where(Function(e) e.@part = part).Select(Function(e) Drawing.Wrap(e)).ToList()
         End Function
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return All().Count
-            End Get
-        End Property
 
         Public Sub Remove(Index As Object)
-            All()(CInt(Index)).Remove()
+            Item(CInt(Index)).Node.Remove()
         End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return All().Select(Function(e) Drawing.Wrap(e)).GetEnumerator()
-        End Function
     End Class
 
     Public Interface IAeccPipeNetworkPart
@@ -670,7 +618,7 @@ Namespace Autodesk.AECC.Interop.Pipe
 
     ''' <summary>The structures or the pipes of one network.</summary>
     Public Class AeccParts(Of T As AeccPipeNetworkPart)
-        Implements IEnumerable
+        Inherits ElementList(Of T)
         Private ReadOnly net As XElement
         Private ReadOnly kind As String
 
@@ -679,20 +627,8 @@ Namespace Autodesk.AECC.Interop.Pipe
             Me.kind = kind
         End Sub
 
-        Private Function All() As List(Of T)
+        Protected Overrides Function All() As List(Of T)
             Return net.Elements(kind).Select(Function(e) CType(Drawing.Wrap(e), T)).ToList()
-        End Function
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return net.Elements(kind).Count
-            End Get
-        End Property
-
-        Public Function Item(Index As Object) As T
-            Dim p = If(TypeOf Index Is String, All().FirstOrDefault(Function(x) x.Name = CStr(Index)), All().ElementAtOrDefault(CInt(Index)))
-            If p Is Nothing Then Throw New ArgumentException("Part not found: " & CStr(Index))
-            Return p
         End Function
 
         Public Sub Remove(Index As Object)
@@ -708,10 +644,6 @@ Namespace Autodesk.AECC.Interop.Pipe
             net.Add(e)
             CType(Drawing.Wrap(e), T).SwapPartFamilyAndSize(FamilyGuid, SizeFilter)
             Return e
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return All().GetEnumerator()
         End Function
     End Class
 
@@ -816,30 +748,16 @@ Namespace Autodesk.AECC.Interop.Pipe
     End Class
 
     Public Class AeccPipeNetworks
-        Implements IEnumerable
+        Inherits ElementList(Of AeccPipeNetwork)
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Drawing.Current.Root.Elements("network").Count
-            End Get
-        End Property
-
-        ''' <summary>A network by name or index; throws when there is none.</summary>
-        Public Function Item(Index As Object) As AeccPipeNetwork
-            Dim all = Drawing.Current.Root.Elements("network").ToList()
-            Dim e = If(TypeOf Index Is String, all.FirstOrDefault(Function(n) n.@name = CStr(Index)), all.ElementAtOrDefault(CInt(Index)))
-            If e Is Nothing Then Throw New ArgumentException("Pipe network not found: " & CStr(Index))
-            Return Drawing.Wrap(e)
+        Protected Overrides Function All() As List(Of AeccPipeNetwork)
+            Return Drawing.Current.Root.Elements("network").Select(Function(e) CType(Drawing.Wrap(e), AeccPipeNetwork)).ToList()
         End Function
 
         Public Function Add(Name As String) As AeccPipeNetwork
             Dim n = <network handle=<%= Drawing.Current.NewHandle() %> name=<%= Name %>/>
             Drawing.Current.Root.Add(n)
             Return Drawing.Wrap(n)
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Drawing.Current.Root.Elements("network").Select(Function(e) Drawing.Wrap(e)).ToList().GetEnumerator()
         End Function
     End Class
 End Namespace

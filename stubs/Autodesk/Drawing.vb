@@ -103,4 +103,31 @@ Namespace Autodesk.AutoCAD.Host
             Return Drawing.Current.ByHandle(s)
         End Function
     End Class
+
+    ''' <summary>What the collections share: Count, Item by index or by name (throwing when there is
+    ''' none) and For Each, over the objects All gives.</summary>
+    Public MustInherit Class ElementList(Of T As Class)
+        Implements IEnumerable
+
+        Protected MustOverride Function All() As List(Of T)
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return All().Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(Index As Object) As T
+            Get
+                Dim l = All()
+                Dim x = If(TypeOf Index Is String, l.FirstOrDefault(Function(o) CObj(o).Name = CStr(Index)), l.ElementAtOrDefault(CInt(Index)))
+                If x Is Nothing Then Throw New ArgumentException("Not found: " & CStr(Index))
+                Return x
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return All().GetEnumerator()
+        End Function
+    End Class
 End Namespace
