@@ -75,6 +75,7 @@ Public Class CalcTests
         ' V real 0.60 m/s under VMIN is red and listed; clicking a listed error selects its row,
         ' and the preview draws the selected pipe.
         Assert.Equal(Color.Red, G.Item("DVREAL", 0).Style.ForeColor)
+        Assert.Equal("Velocidade real", CType(G.Item("DVREAL", 0).Tag, DataGridViewRow).Cells("MENSAGEM").Value)
         Dim desenho = Function()
                           Dim b As Bitmap = CType(M("PictureBox1"), PictureBox).Image
                           Return Enumerable.Range(0, b.Width).Any(Function(x) b.GetPixel(x, b.Height \ 2).A > 0)
@@ -384,12 +385,20 @@ Public Class CalcTests
             Aperta("VerTodasToolStripMenuItem")
             Assert.True(G.Columns("DEXT").Visible)
             Assert.False(G.Columns("DTT").Visible)
-            ' Colunas: DEXT hidden, then the state saved under the key the sheet reads.
-            Host.OnDialogs(Sub(f)
-                               CType(Host.Member(f, "DataGridView3"), DataGridView).Rows.Cast(Of DataGridViewRow).First(Function(r) r.HeaderCell.Value = "DEXT").Cells("VISIVEL").Value = False
-                               f.Close()
-                           End Sub)
-            Aperta("EscolherToolStripMenuItem1")
+            ' Colunas: DEXT shown with its description and format, then hidden and given a new
+            ' format, which is shown again when the sheet opens anew (at the end).
+            Dim mostrado As Object() = Nothing
+            Dim colunas = Sub(mudar As Boolean)
+                              Host.OnDialogs(Sub(f)
+                                                 Dim l = CType(Host.Member(f, "DataGridView3"), DataGridView).Rows.Cast(Of DataGridViewRow).First(Function(r) r.HeaderCell.Value = "DEXT")
+                                                 mostrado = {l.Cells("DESCRICAO").Value, l.Cells("FORMATO").Value}
+                                                 If mudar Then l.Cells("VISIVEL").Value = False : l.Cells("FORMATO").Value = "N4"
+                                                 f.Close()
+                                             End Sub)
+                              Aperta("EscolherToolStripMenuItem1")
+                          End Sub
+            colunas(True)
+            Assert.Equal({"Extensão do trecho", "N2"}, mostrado)
             Assert.False(G.Columns("DEXT").Visible)
             Aperta("SalvarEstadoToolStripMenuItem")
             Dim cols = System.Text.RegularExpressions.Regex.Match(File.ReadAllText(ini), "DREN_COLS=(.*)").Groups(1).Value.Trim().Split({", "}, 0)
@@ -419,6 +428,10 @@ Public Class CalcTests
             Aperta("EscolherEquaçãoDeChuvaToolStripMenuItem")
             Assert.Equal(2, M("N_EQ"))
             Assert.Equal(1, CType(M("UNDOLIST"), Collection).Count)
+            Abre(h, "25", "Drenagem")
+            Assert.Equal(V("DEXT", 1).ToString("N4"), G.Item("DEXT", 1).FormattedValue)
+            colunas(False)
+            Assert.Equal("N4", mostrado(1))
         Finally
             File.WriteAllText(ini, texto)
         End Try

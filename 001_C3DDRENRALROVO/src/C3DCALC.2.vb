@@ -44,6 +44,8 @@ Partial Class C3DCALC
         For Each COL As DataGridViewColumn In DataGridView1.Columns
             TODAS &= ", " & COL.Name.Substring(1)
             COL.DefaultCellStyle.Format = GPPS(INIFILE, "FORMATO", COL.Name, COL.DefaultCellStyle.Format)
+            ' Colunas lê e grava o formato no modelo das células
+            COL.CellTemplate.Style.Format = COL.DefaultCellStyle.Format
         Next
         DREN_COLS = GPPS(INIFILE, "PLAN", "DREN_COLS", TODAS.Substring(2))
         RALROVO_COLS = GPPS(INIFILE, "PLAN", "RALROVO_COLS", TODAS.Substring(2))

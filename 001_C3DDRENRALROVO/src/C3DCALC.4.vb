@@ -429,6 +429,13 @@ Partial Public Class C3DCALC
         ' Setting the count to 0 first clears the rows left from the previous run.
         DataGridView1.RowCount = 0
         DataGridView1.RowCount = QTD + 2
+        ' Mono gives every new cell the column template's own style object (the format that
+        ' Colunas shows); each cell gets a copy, so that colouring one cell leaves the others.
+        For Each R As DataGridViewRow In DataGridView1.Rows
+            For Each CEL As DataGridViewCell In R.Cells
+                CEL.Style = New DataGridViewCellStyle(CEL.Style)
+            Next
+        Next
         Dim i As Integer
         Dim maxv As Double
         Dim k As Integer

@@ -871,6 +871,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle5.Format = "N3"
         Me.DCTM.DefaultCellStyle = DataGridViewCellStyle5
         Me.DCTM.HeaderText = "CtM (m)"
+        Me.DCTM.ToolTipText = "Cota do terreno a montante"
         Me.DCTM.Name = "DCTM"
         Me.DCTM.ReadOnly = True
         Me.DCTM.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -881,6 +882,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle6.Format = "N3"
         Me.DCTJ.DefaultCellStyle = DataGridViewCellStyle6
         Me.DCTJ.HeaderText = "CtJ (m)"
+        Me.DCTJ.ToolTipText = "Cota do terreno a jusante"
         Me.DCTJ.Name = "DCTJ"
         Me.DCTJ.ReadOnly = True
         Me.DCTJ.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -891,6 +893,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle7.Format = "N2"
         Me.DEXT.DefaultCellStyle = DataGridViewCellStyle7
         Me.DEXT.HeaderText = "Ext (m)"
+        Me.DEXT.ToolTipText = "Extensão do trecho"
         Me.DEXT.Name = "DEXT"
         Me.DEXT.ReadOnly = True
         Me.DEXT.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -903,6 +906,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle8.Format = "N2"
         Me.DCOEF.DefaultCellStyle = DataGridViewCellStyle8
         Me.DCOEF.HeaderText = "Coef. Ext"
+        Me.DCOEF.ToolTipText = "Coeficiente da extensão fictícia"
         Me.DCOEF.Name = "DCOEF"
         Me.DCOEF.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DCOEF.Width = 51
@@ -912,6 +916,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle9.Format = "N2"
         Me.DEXTFIC.DefaultCellStyle = DataGridViewCellStyle9
         Me.DEXTFIC.HeaderText = "Ext. Fic. (m)"
+        Me.DEXTFIC.ToolTipText = "Extensão fictícia do trecho"
         Me.DEXTFIC.Name = "DEXTFIC"
         Me.DEXTFIC.ReadOnly = True
         Me.DEXTFIC.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -922,6 +927,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle10.Format = "N2"
         Me.DSEXT.DefaultCellStyle = DataGridViewCellStyle10
         Me.DSEXT.HeaderText = "S (Ext Real)"
+        Me.DSEXT.ToolTipText = "Soma das extensões a montante"
         Me.DSEXT.Name = "DSEXT"
         Me.DSEXT.ReadOnly = True
         Me.DSEXT.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -932,6 +938,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle11.Format = "N2"
         Me.DSEXTFIC.DefaultCellStyle = DataGridViewCellStyle11
         Me.DSEXTFIC.HeaderText = "S Ext. Fic."
+        Me.DSEXTFIC.ToolTipText = "Soma das extensões fictícias a montante"
         Me.DSEXTFIC.Name = "DSEXTFIC"
         Me.DSEXTFIC.ReadOnly = True
         Me.DSEXTFIC.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -942,6 +949,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle12.Format = "N4"
         Me.DTRR.DefaultCellStyle = DataGridViewCellStyle12
         Me.DTRR.HeaderText = "Trr (m/m)"
+        Me.DTRR.ToolTipText = "Declividade do terreno"
         Me.DTRR.Name = "DTRR"
         Me.DTRR.ReadOnly = True
         Me.DTRR.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -954,6 +962,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle13.Format = "N2"
         Me.DC.DefaultCellStyle = DataGridViewCellStyle13
         Me.DC.HeaderText = "Coef. C"
+        Me.DC.ToolTipText = "Coeficiente de escoamento superficial"
         Me.DC.Name = "DC"
         Me.DC.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DC.Width = 43
@@ -963,6 +972,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle14.Format = "N3"
         Me.DNMAN.DefaultCellStyle = DataGridViewCellStyle14
         Me.DNMAN.HeaderText = "n Man."
+        Me.DNMAN.ToolTipText = "Coeficiente de Manning"
         Me.DNMAN.Name = "DNMAN"
         Me.DNMAN.ReadOnly = True
         Me.DNMAN.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -976,6 +986,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle15.Format = "N1"
         Me.DTCBL.DefaultCellStyle = DataGridViewCellStyle15
         Me.DTCBL.HeaderText = "tc' (min)"
+        Me.DTCBL.ToolTipText = "Tempo de concentração inicial da área"
         Me.DTCBL.Name = "DTCBL"
         Me.DTCBL.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DTCBL.Width = 44
@@ -985,6 +996,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle16.Format = "N0"
         Me.DAREA.DefaultCellStyle = DataGridViewCellStyle16
         Me.DAREA.HeaderText = "A (m²)"
+        Me.DAREA.ToolTipText = "Área de contribuição"
         Me.DAREA.Name = "DAREA"
         Me.DAREA.ReadOnly = True
         Me.DAREA.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -995,6 +1007,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle17.Format = "N0"
         Me.DCXA.DefaultCellStyle = DataGridViewCellStyle17
         Me.DCXA.HeaderText = "CxA (m²)"
+        Me.DCXA.ToolTipText = "Coeficiente C vezes a área"
         Me.DCXA.Name = "DCXA"
         Me.DCXA.ReadOnly = True
         Me.DCXA.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1005,6 +1018,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle18.Format = "N0"
         Me.DSCXA.DefaultCellStyle = DataGridViewCellStyle18
         Me.DSCXA.HeaderText = "S (CxA)"
+        Me.DSCXA.ToolTipText = "Soma de C x A a montante"
         Me.DSCXA.Name = "DSCXA"
         Me.DSCXA.ReadOnly = True
         Me.DSCXA.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1015,6 +1029,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle19.Format = "N3"
         Me.DQESC.DefaultCellStyle = DataGridViewCellStyle19
         Me.DQESC.HeaderText = "Q esc (m³/s)"
+        Me.DQESC.ToolTipText = "Vazão de escoamento"
         Me.DQESC.Name = "DQESC"
         Me.DQESC.ReadOnly = True
         Me.DQESC.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1025,6 +1040,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle20.Format = "N3"
         Me.DCOEFR.DefaultCellStyle = DataGridViewCellStyle20
         Me.DCOEFR.HeaderText = "n (C. Ret.)"
+        Me.DCOEFR.ToolTipText = "Coeficiente de retardo"
         Me.DCOEFR.Name = "DCOEFR"
         Me.DCOEFR.ReadOnly = True
         Me.DCOEFR.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1035,6 +1051,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle21.Format = "N0"
         Me.DSAREAREAL.DefaultCellStyle = DataGridViewCellStyle21
         Me.DSAREAREAL.HeaderText = "S (A. Real)"
+        Me.DSAREAREAL.ToolTipText = "Soma das áreas a montante"
         Me.DSAREAREAL.Name = "DSAREAREAL"
         Me.DSAREAREAL.ReadOnly = True
         Me.DSAREAREAL.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1045,6 +1062,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle22.Format = "N3"
         Me.DQCAP.DefaultCellStyle = DataGridViewCellStyle22
         Me.DQCAP.HeaderText = "Q cap (m³/s)"
+        Me.DQCAP.ToolTipText = "Vazão de capacidade do tubo"
         Me.DQCAP.Name = "DQCAP"
         Me.DQCAP.ReadOnly = True
         Me.DQCAP.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1056,6 +1074,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle23.Format = "N2"
         Me.DVSP.DefaultCellStyle = DataGridViewCellStyle23
         Me.DVSP.HeaderText = "Vel Sp. (m/s)"
+        Me.DVSP.ToolTipText = "Velocidade a seção plena"
         Me.DVSP.Name = "DVSP"
         Me.DVSP.ReadOnly = True
         Me.DVSP.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1067,6 +1086,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle24.Format = "N2"
         Me.DVREAL.DefaultCellStyle = DataGridViewCellStyle24
         Me.DVREAL.HeaderText = "V Real (m/s)"
+        Me.DVREAL.ToolTipText = "Velocidade real"
         Me.DVREAL.Name = "DVREAL"
         Me.DVREAL.ReadOnly = True
         Me.DVREAL.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1087,6 +1107,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle26.Format = "N3"
         Me.DQI.DefaultCellStyle = DataGridViewCellStyle26
         Me.DQI.HeaderText = "QI (L/s)"
+        Me.DQI.ToolTipText = "Vazão inicial"
         Me.DQI.Name = "DQI"
         Me.DQI.ReadOnly = True
         Me.DQI.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1097,6 +1118,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle27.Format = "N3"
         Me.DQF.DefaultCellStyle = DataGridViewCellStyle27
         Me.DQF.HeaderText = "QF (L/s)"
+        Me.DQF.ToolTipText = "Vazão final"
         Me.DQF.Name = "DQF"
         Me.DQF.ReadOnly = True
         Me.DQF.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1109,6 +1131,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle28.Format = "N2"
         Me.DCINI.DefaultCellStyle = DataGridViewCellStyle28
         Me.DCINI.HeaderText = "C Ini (L/s)"
+        Me.DCINI.ToolTipText = "Contribuição inicial no PV de montante"
         Me.DCINI.Name = "DCINI"
         Me.DCINI.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DCINI.Width = 53
@@ -1118,6 +1141,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle29.Format = "N3"
         Me.DSCINI.DefaultCellStyle = DataGridViewCellStyle29
         Me.DSCINI.HeaderText = "S C Ini (L/s)"
+        Me.DSCINI.ToolTipText = "Soma das contribuições iniciais a montante"
         Me.DSCINI.Name = "DSCINI"
         Me.DSCINI.ReadOnly = True
         Me.DSCINI.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1130,6 +1154,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle30.NullValue = Nothing
         Me.DDN.DefaultCellStyle = DataGridViewCellStyle30
         Me.DDN.HeaderText = "DN"
+        Me.DDN.ToolTipText = "Diâmetro nominal"
         Me.DDN.Name = "DDN"
         Me.DDN.Width = 29
         '
@@ -1138,6 +1163,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle31.Format = "N1"
         Me.DLF.DefaultCellStyle = DataGridViewCellStyle31
         Me.DLF.HeaderText = "Lf (%)"
+        Me.DLF.ToolTipText = "Lâmina d'água final"
         Me.DLF.Name = "DLF"
         Me.DLF.ReadOnly = True
         Me.DLF.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1148,6 +1174,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle32.Format = "N1"
         Me.DLI.DefaultCellStyle = DataGridViewCellStyle32
         Me.DLI.HeaderText = "Li (%)"
+        Me.DLI.ToolTipText = "Lâmina d'água inicial"
         Me.DLI.Name = "DLI"
         Me.DLI.ReadOnly = True
         Me.DLI.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1160,6 +1187,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle33.Format = "N4"
         Me.DINCTB.DefaultCellStyle = DataGridViewCellStyle33
         Me.DINCTB.HeaderText = "Decl (m/m)"
+        Me.DINCTB.ToolTipText = "Declividade do tubo"
         Me.DINCTB.Name = "DINCTB"
         Me.DINCTB.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DINCTB.Width = 59
@@ -1170,6 +1198,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle34.Format = "N2"
         Me.DVI.DefaultCellStyle = DataGridViewCellStyle34
         Me.DVI.HeaderText = "VI (m/s)"
+        Me.DVI.ToolTipText = "Velocidade inicial"
         Me.DVI.Name = "DVI"
         Me.DVI.ReadOnly = True
         Me.DVI.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1180,6 +1209,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle35.Format = "N2"
         Me.DTT.DefaultCellStyle = DataGridViewCellStyle35
         Me.DTT.HeaderText = "T. Trat (Pa)"
+        Me.DTT.ToolTipText = "Tensão trativa"
         Me.DTT.Name = "DTT"
         Me.DTT.ReadOnly = True
         Me.DTT.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1191,6 +1221,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle36.Format = "N2"
         Me.DVF.DefaultCellStyle = DataGridViewCellStyle36
         Me.DVF.HeaderText = "VF (m/s)"
+        Me.DVF.ToolTipText = "Velocidade final"
         Me.DVF.Name = "DVF"
         Me.DVF.ReadOnly = True
         Me.DVF.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1202,6 +1233,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle37.Format = "N2"
         Me.DVC.DefaultCellStyle = DataGridViewCellStyle37
         Me.DVC.HeaderText = "Vc (m/s)"
+        Me.DVC.ToolTipText = "Velocidade crítica"
         Me.DVC.Name = "DVC"
         Me.DVC.ReadOnly = True
         Me.DVC.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1212,6 +1244,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle38.Format = "N3"
         Me.DCFM.DefaultCellStyle = DataGridViewCellStyle38
         Me.DCFM.HeaderText = "Cf M (m)"
+        Me.DCFM.ToolTipText = "Cota de fundo a montante"
         Me.DCFM.Name = "DCFM"
         Me.DCFM.ReadOnly = True
         Me.DCFM.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -1223,6 +1256,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle39.Format = "N3"
         Me.DCD.DefaultCellStyle = DataGridViewCellStyle39
         Me.DCD.HeaderText = "Cf J (m)"
+        Me.DCD.ToolTipText = "Cota de fundo a jusante"
         Me.DCD.Name = "DCD"
         Me.DCD.ReadOnly = True
         Me.DCD.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -1236,6 +1270,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle40.Format = "N2"
         Me.DPRFM.DefaultCellStyle = DataGridViewCellStyle40
         Me.DPRFM.HeaderText = "PrfM (m)"
+        Me.DPRFM.ToolTipText = "Profundidade a montante"
         Me.DPRFM.Name = "DPRFM"
         Me.DPRFM.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DPRFM.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1244,6 +1279,7 @@ Partial Class C3DCALC
         'DTR
         '
         Me.DTR.HeaderText = "Trecho"
+        Me.DTR.ToolTipText = "Pontos do trecho com cobrimento insuficiente ou além da profundidade máxima"
         Me.DTR.Name = "DTR"
         Me.DTR.ReadOnly = True
         Me.DTR.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -1257,6 +1293,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle41.Format = "N2"
         Me.DPRFJ.DefaultCellStyle = DataGridViewCellStyle41
         Me.DPRFJ.HeaderText = "Prf J (m)"
+        Me.DPRFJ.ToolTipText = "Profundidade a jusante"
         Me.DPRFJ.Name = "DPRFJ"
         Me.DPRFJ.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DPRFJ.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1267,6 +1304,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle42.Format = "N2"
         Me.DTM.DefaultCellStyle = DataGridViewCellStyle42
         Me.DTM.HeaderText = "tc (min)"
+        Me.DTM.ToolTipText = "Tempo de concentração"
         Me.DTM.Name = "DTM"
         Me.DTM.ReadOnly = True
         Me.DTM.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1277,6 +1315,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle43.Format = "N2"
         Me.DTP.DefaultCellStyle = DataGridViewCellStyle43
         Me.DTP.HeaderText = "TP (min)"
+        Me.DTP.ToolTipText = "Tempo de percurso no trecho"
         Me.DTP.Name = "DTP"
         Me.DTP.ReadOnly = True
         Me.DTP.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1287,6 +1326,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle44.Format = "N2"
         Me.DDEG.DefaultCellStyle = DataGridViewCellStyle44
         Me.DDEG.HeaderText = "Deg. (m)"
+        Me.DDEG.ToolTipText = "Degrau no PV de jusante"
         Me.DDEG.Name = "DDEG"
         Me.DDEG.ReadOnly = True
         Me.DDEG.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1299,6 +1339,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle45.Format = "n2"
         Me.DOFFSET.DefaultCellStyle = DataGridViewCellStyle45
         Me.DOFFSET.HeaderText = "tampa / tubo"
+        Me.DOFFSET.ToolTipText = "Distância da tampa ao tubo"
         Me.DOFFSET.Name = "DOFFSET"
         Me.DOFFSET.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DOFFSET.Width = 48
@@ -1308,6 +1349,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle46.Format = "N2"
         Me.DVALA.DefaultCellStyle = DataGridViewCellStyle46
         Me.DVALA.HeaderText = "Vala (m)"
+        Me.DVALA.ToolTipText = "Largura da vala"
         Me.DVALA.Name = "DVALA"
         Me.DVALA.ReadOnly = True
         Me.DVALA.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1318,6 +1360,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle47.Format = "N2"
         Me.DESCMEC.DefaultCellStyle = DataGridViewCellStyle47
         Me.DESCMEC.HeaderText = "E. Mec (m³)"
+        Me.DESCMEC.ToolTipText = "Escavação mecânica"
         Me.DESCMEC.Name = "DESCMEC"
         Me.DESCMEC.ReadOnly = True
         Me.DESCMEC.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1328,6 +1371,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle48.Format = "N2"
         Me.DESCMAN.DefaultCellStyle = DataGridViewCellStyle48
         Me.DESCMAN.HeaderText = "E. Man. (m³)"
+        Me.DESCMAN.ToolTipText = "Escavação manual"
         Me.DESCMAN.Name = "DESCMAN"
         Me.DESCMAN.ReadOnly = True
         Me.DESCMAN.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1338,6 +1382,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle49.Format = "N2"
         Me.DATERMEC.DefaultCellStyle = DataGridViewCellStyle49
         Me.DATERMEC.HeaderText = "R. Mec. (m³)"
+        Me.DATERMEC.ToolTipText = "Aterro mecânico"
         Me.DATERMEC.Name = "DATERMEC"
         Me.DATERMEC.ReadOnly = True
         Me.DATERMEC.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1348,6 +1393,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle50.Format = "N2"
         Me.DATERMAN.DefaultCellStyle = DataGridViewCellStyle50
         Me.DATERMAN.HeaderText = "R. Man. (m³)"
+        Me.DATERMAN.ToolTipText = "Aterro manual"
         Me.DATERMAN.Name = "DATERMAN"
         Me.DATERMAN.ReadOnly = True
         Me.DATERMAN.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
@@ -1359,6 +1405,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle51.BackColor = System.Drawing.Color.LemonChiffon
         Me.DPMSURF.DefaultCellStyle = DataGridViewCellStyle51
         Me.DPMSURF.HeaderText = "PVM Surface"
+        Me.DPMSURF.ToolTipText = "Superfície do PV de montante"
         Me.DPMSURF.Name = "DPMSURF"
         Me.DPMSURF.Width = 69
         '
@@ -1368,6 +1415,7 @@ Partial Class C3DCALC
         DataGridViewCellStyle52.BackColor = System.Drawing.Color.LemonChiffon
         Me.DTRSURF.DefaultCellStyle = DataGridViewCellStyle52
         Me.DTRSURF.HeaderText = "TR Surface"
+        Me.DTRSURF.ToolTipText = "Superfície do terreno ao longo do trecho"
         Me.DTRSURF.Name = "DTRSURF"
         Me.DTRSURF.Width = 61
         '
