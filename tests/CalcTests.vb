@@ -41,6 +41,12 @@ Public Class CalcTests
         M(item & "_Click", Nothing, EventArgs.Empty)
     End Sub
 
+    ''' <summary>Recalculates the sheet as its handlers do, with the grid's events held.</summary>
+    Private Sub Recalcula()
+        M("PROCESSA_EVENTOS", False)
+        M("recalc_planilha")
+    End Sub
+
     Private Shared Function Modulo(h As Host, Optional name As String = "C3DRENESG") As Type
         Return h.Session.Plugin.GetTypes().First(Function(t) t.Name.StartsWith(name))
     End Function
@@ -88,6 +94,13 @@ Public Class CalcTests
         M("DataGridView3_CellClick", Nothing, New DataGridViewCellEventArgs(0, erro.Index))
         Assert.Equal(0, G.SelectedRows(0).Index)
         Assert.True(desenho())
+        ' A cell still red at each recalculation keeps its row and is counted once, so a new
+        ' error is still listed within QTDERROS.
+        Host.Member(Modulo(h), "QTDERROS", G(3).RowCount + 1)
+        Recalcula()
+        Recalcula()
+        G.Item("DINCTB", 2).Value = -0.01
+        Assert.Contains(G(3).Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("LINHA").Value) = 2 AndAlso r.Cells("MENSAGEM").Value = "Declividade do tubo")
 
         Assert.Contains("<Drenagem>: Esgoto", Abre(h, "25", "Esgoto"))
         Assert.Equal(90, V("DSEXT", 2))
@@ -236,15 +249,20 @@ Public Class CalcTests
                            End Sub)
             Clica("EditarCoeficienteDeRetardoToolStripMenuItem")
             Assert.Equal({1, 1, 0.8, 0.8}, Enumerable.Range(0, 4).Select(Function(r) V("DCOEFR", r)))
-            ' TC from the length and the drop: 1 km falling 1 m gives 57 min.
-            Host.OnDialogs(Sub(f)
-                               Host.Member(f, "BOX_L").Text = "1000"
-                               Host.Member(f, "BOX_INI").Text = "101"
-                               Host.Member(f, "BOX_FIM").Text = "100"
-                               Host.Member(f, "BTOK").PerformClick()
-                           End Sub)
-            Clica("CalcularToolStripMenuItem1", "DTCBL", 1)
+            ' TC from the length and the drop: 1 km falling 1 m gives 57 min; no drop gives 0.
+            Dim calctc = Sub(inicio As String, row As Integer)
+                             Host.OnDialogs(Sub(f)
+                                                Host.Member(f, "BOX_L").Text = "1000"
+                                                Host.Member(f, "BOX_INI").Text = inicio
+                                                Host.Member(f, "BOX_FIM").Text = "100"
+                                                Host.Member(f, "BTOK").PerformClick()
+                                            End Sub)
+                             Clica("CalcularToolStripMenuItem1", "DTCBL", row)
+                         End Sub
+            calctc("101", 1)
             Assert.Equal(57, V("DTM", 1), 6)
+            calctc("100", 2)
+            Assert.Equal(0, V("DTCBL", 2))
             ' Structure and pipe types of the selected rows (SUBSTPV): PV 1200, DN 600.
             G.ClearSelection()
             G.Rows(1).Selected = True
@@ -342,6 +360,38 @@ Public Class CalcTests
         Assert.Contains("Esgoto sanitário", calc.Text)
         Assert.Equal(200, M("PINI"))
     End Sub
+    <Fact>
+    Public Sub Flow_depth_box_sections_and_crown_alignment_follow_their_rules()
+        Dim h As New Host
+        Abre(h, "25", "Drenagem")
+        ' Half full, the depth found at the window's lower bound: its own hydraulic radius, dn/4.
+        Dim a As Object() = {0.15 ^ (2 / 3) * 0.1 / 0.013 * Math.PI * 0.09 / 2, 0.6, 0.0, 0.01, 0.013, 0.0, 0.0, 0.0}
+        M("get_lamina_vel", a)
+        Assert.Equal({50, 0.15}, {CDbl(a(5)), CDbl(a(7))}.Select(Function(x) Math.Round(x, 6)))
+        ' T-1 as a triple box 1.5 m wide and 1 m high: three times one box's capacity.
+        Autodesk.AutoCAD.Host.Drawing.Current.Root.Descendants("size").Single(Function(s) s.@name = "DN 400").Add(<f n="PIH" v="1000" u="mm" t="1"/>, <f n="PIW" v="1500" u="mm" t="1"/>)
+        Dim tubos As Array = Host.Member(Modulo(h), "LPIPE_TYPE")
+        Dim Tipo = Sub(row As Integer, campo As String, valor As Object)
+                       Dim t As ValueType = tubos.GetValue(row)
+                       t.GetType().GetField(campo).SetValue(t, valor)
+                       tubos.SetValue(t, row)
+                   End Sub
+        Tipo(1, "TIPO", "BTRC")
+        Recalcula()
+        Assert.Equal(3 / 0.013 * (1.5 / 5) ^ (2 / 3) * V("DINCTB", 1) ^ 0.5 * 1.5, V("DQCAP", 1), 6)
+        ' Crown alignment at PV-B: T-2 made DN 600 takes the lower of the incoming DN 300
+        ' crowns, 96.30 and then 96.10.
+        Tipo(1, "TIPO", "TB")
+        Host.Member(Modulo(h), "ALINHAGERATRIZ", True)
+        Dim pin = M("LPIN")(2), lcd As Double() = M("LCD")
+        Tipo(pin(0), "SF", 0)
+        Tipo(pin(1), "SF", 0)
+        lcd(pin(0)) = 96.0
+        lcd(pin(1)) = 95.8
+        G.Item("DDN", 2).Value = 3
+        Assert.Equal(95.5, V("DCFM", 2), 6)
+    End Sub
+
     ''' <summary>Clicks a control of the sheet through its Click event, as the user does.</summary>
     Private Sub Aperta(item As String)
         Dim c = M(item)
@@ -461,7 +511,7 @@ Public Class CalcTests
         For Each b In {"botao_zoom", "botao_zoomais", "botao_zoommenos", "botao_minimiza"}
             Aperta(b)
         Next
-        Assert.Matches("Zoom: \(-5, 35\) - \(55, 65\)\s+Zoom: 2X\s+Zoom: 0.5X", h.Printed)
+        Assert.Matches("Zoom: \(-5, 50\) - \(55, 50\)\s+Zoom: 2X\s+Zoom: 0.5X", h.Printed)
         Assert.Equal(FormWindowState.Minimized, calc.WindowState)
     End Sub
 End Class

@@ -52,7 +52,7 @@ Public Class NetworkTests
                            f.AcceptButton.PerformClick()
                        End Sub)
         Dim o = h.Run("C3Dlabels")
-        Assert.StartsWith("Nome da estrutura,", lists)
+        Assert.StartsWith("Nome da estrutura;", lists)
         Assert.EndsWith(";Rede 1,Rede 2", lists)
         Assert.Contains("Comando: (DEFUN *FL* (H S)", o)
         For Each l In {"21"" ""Nome da estrutura", "62"" ""Nome da estrutura", "26"" ""Nome do tubo", "64"" ""Nome do tubo", "25"" ""Degrau", "28"" ""Tubo de queda"}
@@ -73,6 +73,10 @@ Public Class NetworkTests
         h.Run("C3DRotStruc", "20 61", "1B 1E")
         Assert.Equal(-Math.PI / 2, CDbl(h.Node("20").Attribute("rotation")), 9)
         Assert.Equal(Math.PI / 4, CDbl(h.Node("61").Attribute("rotation")), 9)
+        ' PV-B, after PV-C, projects onto none of the alignments and keeps its rotation.
+        h.Run("C3DRotStruc", "22 21", "1E")
+        Assert.Equal(-Math.PI / 2, CDbl(h.Node("22").@rotation), 9)
+        Assert.Equal("0", h.Node("21").@rotation)
         h.Run("C3DSetAlign", "20 61", "1B 1E")
         Assert.Equal({"Eixo 1", "Eixo 2"}, {h.Node("20").@alignment, h.Node("61").@alignment})
     End Sub
@@ -184,12 +188,8 @@ Public Class NetworkTests
     End Sub
 
     <Fact>
-    Public Sub C3DMoveToNetWork_moves_the_parts_into_the_named_network_creating_it_with_the_chosen_part_list()
+    Public Sub C3DMoveToNetWork_moves_the_parts_into_the_named_network_creating_it_with_the_only_part_list()
         Dim h As New Host
-        Host.OnDialogs(Sub(f)
-                           f.Controls.OfType(Of ListBox).Single().SelectedIndex = 0
-                           f.AcceptButton.PerformClick()
-                       End Sub)
         h.Run("C3DMoveToNetWork", "61 62 63", "Rede 3")
         Dim rede3 = Drawing.Current.Root.Elements("network").Single(Function(n) n.@name = "Rede 3")
         Assert.Equal("Padrão", rede3.@partlist)

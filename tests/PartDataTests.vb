@@ -16,12 +16,16 @@ Public Class PartDataTests
         Dim h As New Host
         SetParam(h, "25", "PID", 0.5)
         Assert.Equal("mm", Field(h, "25", "PID").@u)
+        ' Also when the value is refused (2009 logs the catalog found as the sheet sets its path).
+        h.Session.Plugin.GetType("C3D_DREN_RALROVO.C3DRENESG").GetMethod("set_SharedContentPath").Invoke(Nothing, Nothing)
+        SetParam(h, "26", "PID", "x")
+        Assert.Equal("mm", Field(h, "26", "PID").@u)
         Dim si = h.Session.Plugin.GetType("C3D_DREN_RALROVO.C3DRENESG").GetMethod("get_param_SI").Invoke(Nothing, {Drawing.Current.ByHandle("25"), "PID", -1.0})
         Assert.Equal(If(Host.Build = "2010", 0.5, 0.0005), CDbl(si), 9)
     End Sub
 
     <Fact>
-    Public Sub Each_data_type_is_written_and_a_missing_field_is_appended_with_an_underscore()
+    Public Sub Each_data_type_is_written_and_a_missing_field_is_appended_under_its_name()
         Dim h As New Host
         h.Node("25").Add(<f n="Qtd" t="2" v="1"/>, <f n="Ok" t="3" v="False"/>, <f n="Obs" t="4" v=""/>)
         SetParam(h, "25", "Qtd", 3.7)
@@ -29,7 +33,6 @@ Public Class PartDataTests
         SetParam(h, "25", "Obs", 12)
         Assert.Equal({"4", "True", "12"}, {Field(h, "25", "Qtd").@v, Field(h, "25", "Ok").@v, Field(h, "25", "Obs").@v})
         SetParam(h, "25", "Falta", 1)
-        Assert.NotNull(Field(h, "25", "Falta_"))
-        If Host.Build = "2010" Then Assert.Contains("T-1->Falta=1", h.Printed) Else Assert.Equal("1", Field(h, "25", "Falta_").@v)
+        Assert.Equal("1", Field(h, "25", "Falta").@v)
     End Sub
 End Class

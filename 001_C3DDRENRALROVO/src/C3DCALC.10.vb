@@ -47,10 +47,10 @@ Partial Public Class C3DCALC
             Dim licencia As Boolean = Verificar_Lic()
 
             For Each r As DataGridViewRow In DataGridView2.Rows
-                ' Cancelling closes the file with whatever has been written so far and leaves the
-                ' handler. PM.fim and the open-file prompt are skipped.
+                ' Cancelling flushes and closes the file with whatever has been written so far and
+                ' leaves the handler. PM.fim and the open-file prompt are skipped.
                 If PM.count_and_cancel Then
-                    FileStream.Close()
+                    StreamWriter.Close()
                     Exit Sub
                 End If
                 If valide_var(CStr(r.Tag)) Then
@@ -81,7 +81,7 @@ Partial Public Class C3DCALC
 
             For Each r As DataGridViewRow In DataGridView1.Rows
                 If PM.count_and_cancel Then
-                    FileStream.Close()
+                    StreamWriter.Close()
                     Exit Sub
                 End If
                 ' LPOUT is late-bound. If the lookup or the comparison throws, the exception is
@@ -461,10 +461,10 @@ Partial Public Class C3DCALC
                 ' unchanged.
                 save_to_undo("LCOEFR")
                 LCOEFR = CR.GET_LCOEFR_EDIT()
-                CR.Dispose()
                 POPULA_C_RET()
                 recalc_planilha()
             End If
+            CR.Dispose()
             PROCESSA_EVENTOS = True
         End If
     End Sub
@@ -474,7 +474,7 @@ Partial Public Class C3DCALC
         If N.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Only the row under the context menu receives the computed TC.
             DataGridView1("DTCBL", MOUSEROW).Value = N.TC
-            N.Dispose()
         End If
+        N.Dispose()
     End Sub
 End Class

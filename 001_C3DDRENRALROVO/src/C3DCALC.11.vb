@@ -207,7 +207,7 @@ Partial Public Class C3DCALC
 				' A failed resize is logged and skipped so the rest of the network is still
 				' written.
 				Try
-					pipe_str.ResizeJunctionStructureByRimAndSumpElevations(part_name, cota_pv_jus, cota_ls_jus)
+					pipe_str.ResizeJunctionStructureByRimAndSumpElevations(PARTLIST.Item(LSTRUCTURE_TYPE(i).PF).Guid, cota_pv_jus, cota_ls_jus)
 
 				Catch
 					logme(String.Format(H(71), pipe_str.Name))

@@ -74,6 +74,7 @@ Partial Public Class C3DCALC
 
         Dim NCOR As New CORES
         NCOR.ShowDialog()
+        NCOR.Dispose()
         Me.desenha_perfil()
     End Sub
 
@@ -86,6 +87,7 @@ Partial Public Class C3DCALC
         Dim NRESUMO As New RESUMO(PSTRUT, PTUBO, Me.semec, Me.seman, Me.srmec, Me.srmean, 0 <> Me.DataGridView1.ClipboardCopyMode, Me.Text)
 
         NRESUMO.ShowDialog()
+        NRESUMO.Dispose()
 
 
     End Sub

@@ -127,7 +127,7 @@ Partial Public Class C3DCALC
                 Select Case LPIPE_TYPE(lin).TIPO
                     ' Box sections take height and width. Any other type is circular, and larg 0
                     ' makes get_lamina_vel use the circular formula.
-                    Case "BSRC", "BDRC"
+                    Case "BSRC", "BDRC", "BTRC"
                         dn = GET_PARAM_SF(LPIPE_TYPE(lin), "PIH")
                         larg = GET_PARAM_SF(LPIPE_TYPE(lin), "PIW")
                     Case Else
@@ -157,7 +157,7 @@ Partial Public Class C3DCALC
     ''' belong to the depth found.
     ''' </summary>
     Private Sub get_lamina_vel(qi As Double, dn As Double, larg As Double, inctb As Double, n_manning As Double, ByRef lamina As Double, ByRef veloc As Double, ByRef rh As Double)
-        Dim vazao, v, c, d, e, vi, qt, r, passo As Double
+        Dim vazao, v, c, d, e, vi, qt, r, passo, rd As Double
         Dim porc As Double
         Dim ocq As Integer
 
@@ -184,10 +184,10 @@ Partial Public Class C3DCALC
                 ocq = ocq + 1
 
                 If larg = 0 Then
-                    esgdren_calc_q(d, dn / 2, inctb, n_manning, vi, qt, rh)
+                    esgdren_calc_q(d, dn / 2, inctb, n_manning, vi, qt, rd)
                     esgdren_calc_q(e, dn / 2, inctb, n_manning, v, c, rh)
                 Else
-                    dren_calc_q_ret(d, larg, inctb, n_manning, vi, qt, rh)
+                    dren_calc_q_ret(d, larg, inctb, n_manning, vi, qt, rd)
                     dren_calc_q_ret(e, larg, inctb, n_manning, v, c, rh)
                 End If
                 r = (e + d) / 2
@@ -196,6 +196,7 @@ Partial Public Class C3DCALC
                     porc = d
                     vazao = qt
                     veloc = vi
+                    rh = rd
 
                     Exit While
                 End If
@@ -228,6 +229,8 @@ Partial Public Class C3DCALC
                     e = r
                 End If
             End While
+            ' A discharge within 0.001 of the flow at e needs no pass: the depth found is e.
+            If ocq = 1 Then porc = e
         End If
         ' If no match was found, porc is still 0, so lamina also ends as 0.
         If ocq = 100 Then

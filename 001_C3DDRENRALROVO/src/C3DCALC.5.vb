@@ -73,7 +73,7 @@ Partial Public Class C3DCALC
             ' For box sections, dn is the inner height and larg the inner width. Circular pipes
             ' use the diameter and a width of 0.
             Select Case LPIPE_TYPE(i).TIPO
-                Case "BSRC", "BDRC"
+                Case "BSRC", "BDRC", "BTRC"
                     dn = GET_PARAM_SF(LPIPE_TYPE(i), "PIH")
                     larg = GET_PARAM_SF(LPIPE_TYPE(i), "PIW")
                 Case Else
@@ -416,7 +416,7 @@ Partial Public Class C3DCALC
 
                     Select Case LPIPE_TYPE(i).TIPO
 
-                        Case "BSRC", "BDRC"
+                        Case "BSRC", "BDRC", "BTRC"
                             velr = (1 / nman) * ((larg * dn / (2 * (larg + dn))) ^ 0.6666666666666666) * (inc ^ 0.5)
                             qsec = velr * (larg * dn)
                         Case Else

@@ -117,9 +117,13 @@ Partial Public Class C3DCALC
         End If
         With cel.Style
             If bad_value Then
-                ' Past QTDERROS the cell still turns red but is not listed.
+                ' Past QTDERROS the cell still turns red but is not listed. Only a new row is
+                ' counted; a cell already listed keeps its row.
                 If COLORE_COUNT < QTDERROS Then
-                    If line Is Nothing Then line = DataGridView3.Rows(DataGridView3.Rows.Add)
+                    If line Is Nothing Then
+                        line = DataGridView3.Rows(DataGridView3.Rows.Add)
+                        COLORE_COUNT += 1
+                    End If
                     cel.Tag = line
                     With line
                         .Tag = cel.DataGridView.Name
@@ -133,7 +137,6 @@ Partial Public Class C3DCALC
                             .Cells("MENSAGEM").Value = DataGridView2.Rows(cel.RowIndex).Cells("VARIAVEL").Value
                         End If
                     End With
-                    COLORE_COUNT += 1
                 End If
                 .ForeColor = Color.Red
                 .SelectionForeColor = Color.Red

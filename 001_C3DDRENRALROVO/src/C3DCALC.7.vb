@@ -295,7 +295,7 @@ Partial Public Class C3DCALC
         If PRIMEIRO = False Then
             'zoom pra encaixar no GRAFICO
             TCORR = (PT2(0) - PT1(0)) / 2
-            VCORR = (PT2(0) - PT1(0)) / 2
+            VCORR = (PT2(1) - PT1(1)) / 2
             PT1(0) = PT1(0) - TCORR
             PT1(1) = PT1(1) - VCORR
             PT2(0) = PT2(0) + TCORR
@@ -418,7 +418,7 @@ Partial Public Class C3DCALC
                     get_lin_values(IND)
                     If cd + dn < MAX Then
                         LCFM(i) = cd + dn - HCAL
-                        MAX = LCFM(i) + dn
+                        MAX = LCFM(i) + HCAL
                     End If
                 Next
             End If

@@ -93,7 +93,7 @@ Public Module C3DRENESG
         Dim r As AeccPartList = Nothing
 
 
-        If partlists.Count = 0 Then
+        If partlists.Count = 1 Then
             r = partlists.Item(0)
             GoTo final
         End If
@@ -354,15 +354,15 @@ final:
 
     ''' <summary>
     ''' Accepts either separator. When both are present, the one appearing first is taken as the
-    ''' thousands separator and dropped: "1,234.5" gives "1234.5". A lone comma becomes a dot: "2,5"
-    ''' gives "2.5". Unparsable text gives 0.
+    ''' thousands separator and dropped: "1,234.5" and "1.234,5" give "1234.5". A lone comma
+    ''' becomes a dot: "2,5" gives "2.5". Unparsable text gives 0.
     ''' </summary>
     Public Function cdbl2(ByVal str As String) As Double
         If str.IndexOf(",") >= 0 And str.IndexOf(".") >= 0 Then
             If str.IndexOf(",") < str.IndexOf(".") Then
                 str = str.Replace(",", "")
             Else
-                str = str.Replace(".", "")
+                str = str.Replace(".", "").Replace(",", ".")
             End If
         ElseIf str.IndexOf(",") >= 0 Then
             str = str.Replace(",", ".")
@@ -525,6 +525,7 @@ final:
             End Select
 
         End While
+        xmlReader.Close()
         read_table_xml_catalog = result
     End Function
 
@@ -912,7 +913,7 @@ proximo:
         ' ConnectedPipe is always read at index i, and i stays 0 after a successful read.
         ' Disconnecting a pipe from pvold shifts the remaining ones down, so index 0 yields the
         ' next pipe. i only moves past an index that could not be read. I2 counts the pipes
-        ' handled against L, which is taken before any disconnect.
+        ' handled or skipped against L, which is taken before any disconnect.
         Do While I2 < L 'não foi processado ou não é cavalete
             achou = False
             Dim T As AeccPipe
@@ -921,6 +922,7 @@ proximo:
             Catch EX As Exception
                 logme(Err.Description)
                 i += 1
+                I2 += 1
                 Continue Do
             End Try
             I2 += 1

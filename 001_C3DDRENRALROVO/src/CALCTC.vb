@@ -15,12 +15,14 @@ Public Class CALCTC
     End Sub
     Private Sub calcula()
 
-        ' Empty or non-numeric text throws during conversion, so TC falls back to 0.
+        ' Empty or non-numeric text throws during conversion, so TC falls back to 0. So does a
+        ' drop of zero or less, whose division gives an infinite or not-a-number time.
         Try
             Dim deltaH As Double = BOX_INI.Text - BOX_FIM.Text
             ' L is entered in metres and divided into kilometres; for L = 1000 and a 1 m drop, TC
             ' = 57 minutes.
             TC = 57 * (((BOX_L.Text / 1000) ^ 3 / deltaH) ^ 0.385)
+            If Double.IsInfinity(TC) Or Double.IsNaN(TC) Then TC = 0.0
         Catch
             TC = 0.0
         End Try

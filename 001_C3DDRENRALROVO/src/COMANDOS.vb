@@ -105,7 +105,7 @@ Public Module COMANDOS
 
 
         Dim frm As New LABEL_CONDICIONAL
-        If frm.ShowDialog() <> DialogResult.OK Then Exit Sub
+        If frm.ShowDialog() <> DialogResult.OK Then frm.Dispose() : Exit Sub
 
         ' Este trecho de codigo adiciona a rotina no lisp:
         acmgd.Application.DocumentManager.MdiActiveDocument.SendStringToExecute("(DEFUN *FL* (H S) (VL-LOAD-COM) (setq H (ssadd (HANDENT H) (ssadd))) (sssetfirst H H) (command" & Chr(34) & "AeccAddNetworkPartPlanLabel" & Chr(34) & ")(SSSETFIRST NIL NIL)(vlax-put-property(VLAX-ENAME->VLA-OBJECT (ENTLAST)) " & Chr(34) & "labelstyle" & Chr(34) & " S)(PRINC))" & vbLf, False, False, False)
@@ -190,7 +190,7 @@ Public Module COMANDOS
         Dim align, align_menor As AeccAlignment
 
         Dim objProgress As New MyProgressMeter
-        objProgress.seta_params(count, H(79))
+        objProgress.seta_params(sset.Count, H(79))
         For Each PV In sset
 
             If objProgress.count_and_cancel() Then Exit For
@@ -217,8 +217,10 @@ Public Module COMANDOS
             End If
 
 
-            ' Alignments whose offset is 100000 units or more are never chosen.
+            ' Alignments whose offset is 100000 units or more are never chosen. A structure that
+            ' projects onto none of them keeps its rotation.
             dist_menor_h = 100000.0
+            align_menor = Nothing
 
             For Each align In sset2
                 ' StationOffsetEx returns 0 on success. Alignments the point does not project
@@ -234,7 +236,7 @@ Public Module COMANDOS
 
             ' Station with zero offset gives the foot point on the nearest alignment, so the
             ' structure is turned to face it. lixo is discarded.
-            If align_menor.PointLocationEx(dist_menor_v, 0.0, 0.0001, coord_h, v, lixo) = 0 Then
+            If align_menor IsNot Nothing AndAlso align_menor.PointLocationEx(dist_menor_v, 0.0, 0.0001, coord_h, v, lixo) = 0 Then
                 PV.Rotation = Atan2(v - PV.Position.Y, coord_h - PV.Position.X)
             End If
 

@@ -27,7 +27,6 @@ Public Class LABEL_CONDICIONAL
         Next
         For Each estilo As IAeccLabelStyle In estilos.PipeLabelStyles
 
-            cb_struc.Items.Add(estilo.Name)
             cb_tubos.Items.Add(estilo.Name)
             cb_degrau.Items.Add(estilo.Name)
             cb_tq.Items.Add(estilo.Name)

@@ -38,7 +38,7 @@ Public Class MyProgressMeter
     Public Sub seta_params(ByVal maxval As Integer, ByVal msg As String)
         pm.SetLimit(maxval)
         pm.Start(msg)
-        maxvalue = maxvalue
+        maxvalue = maxval
         bCanceled = False
     End Sub
 

@@ -19,8 +19,8 @@ Public Module c3d2009
             Dato = CType(obj.PartDataRecord.Find(tagname), AeccPartDataField)
         Catch
             Try
-                ' The appended field is named tagname plus "_", not tagname.
-                Dato = CType(obj.PartDataRecord.Append(tagname & "_"), AeccPartDataField)
+                ' The appended field is named tagname, the name the callers read it by.
+                Dato = CType(obj.PartDataRecord.Append(tagname), AeccPartDataField)
             Catch
                 MsgBox(tagname & vbCrLf & Err.Description)
                 Exit Sub

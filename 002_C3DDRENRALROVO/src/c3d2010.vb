@@ -33,9 +33,9 @@ Public Module c3d2010
             dat = obj.PartDataRecord.Find(tagname)
         Catch
             Try
-                ' Only reached when Find throws; the appended field is named tagname with a
-                ' trailing "_".
-                dat = obj.PartDataRecord.Append(tagname & "_", 0)
+                ' Only reached when Find throws; the appended field is named tagname, the name
+                ' the managed lookup below and the callers read it by.
+                dat = obj.PartDataRecord.Append(tagname, 0)
             Catch
                 MsgBox(tagname & vbCrLf & Err.Description)
                 Exit Sub
@@ -43,9 +43,9 @@ Public Module c3d2010
 
         End Try
 
+        ' Kept so the field's units can be put back after the commit, or after a failure.
+        Dim s_units As String = dat.Units
         Try
-            ' Kept so the field's units can be put back after the commit.
-            Dim s_units As String = dat.Units
             If CivilApplication.ActiveDocument.Settings.DrawingSettings.UnitZoneSettings.DrawingUnits = Autodesk.Civil.Settings.DrawingUnitType.Meters Then
                 dat.Units = "m"
             Else
@@ -75,11 +75,12 @@ Public Module c3d2010
                 curva.PartData = prdr
                 tx.Commit()
             End Using
-            dat.Units = s_units
 
         Catch
             ' Failures here are logged, not shown, so the caller carries on.
             logme(vbLf & obj.Name & "->" & tagname & "=" & valor)
+        Finally
+            dat.Units = s_units
         End Try
 
     End Sub
