@@ -360,6 +360,7 @@ Public Class CalcTests
         Assert.Contains("Esgoto sanitário", calc.Text)
         Assert.Equal(200, M("PINI"))
     End Sub
+
     <Fact>
     Public Sub Flow_depth_box_sections_and_crown_alignment_follow_their_rules()
         Dim h As New Host

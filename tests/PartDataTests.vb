@@ -16,7 +16,7 @@ Public Class PartDataTests
         Dim h As New Host
         SetParam(h, "25", "PID", 0.5)
         Assert.Equal("mm", Field(h, "25", "PID").@u)
-        ' Also when the value is refused (2009 logs the catalog found as the sheet sets its path).
+        ' Also when the value is refused; 2009 then logs the part's catalog, whose folder the sheet sets first.
         h.Session.Plugin.GetType("C3D_DREN_RALROVO.C3DRENESG").GetMethod("set_SharedContentPath").Invoke(Nothing, Nothing)
         SetParam(h, "26", "PID", "x")
         Assert.Equal("mm", Field(h, "26", "PID").@u)
