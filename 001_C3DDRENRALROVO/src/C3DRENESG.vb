@@ -65,13 +65,13 @@ Public Module C3DRENESG
         ' The GUIDS entry is a comma list read as TIPO, DESC and, for any other property such as
         ' STYLE, the third field. Spaces are stripped from every field. When the key is missing,
         ' each field is "OBJ".
-        Dim LL As Object = GPPS(INIFILE, "GUIDS", GID, "OBJ,OBJ,OBJ").Replace(" ", "").Split(",")
+        Dim campos As Object = GPPS(INIFILE, "GUIDS", GID, "OBJ,OBJ,OBJ").Replace(" ", "").Split(",")
         If prop = "TIPO" Then
-            GET_GID_PROP = LL(0)
+            GET_GID_PROP = campos(0)
         ElseIf prop = "DESC" Then
-            GET_GID_PROP = LL(1)
+            GET_GID_PROP = campos(1)
         Else
-            GET_GID_PROP = LL(2)
+            GET_GID_PROP = campos(2)
         End If
 
     End Function
@@ -237,7 +237,7 @@ final:
     Public Function AcadObjectToObjectID(ByVal obj As AcadObject) As ObjectId
         ' The COM handle is a hex string. The object must belong to the active drawing, whose
         ' database resolves the handle.
-        Dim intHandle As Long = Long.Parse(CType(obj, IAcadObject).Handle, Globalization.NumberStyles.HexNumber)
+        Dim intHandle As Long = Long.Parse(obj.Handle, Globalization.NumberStyles.HexNumber)
         Dim objHandle As Handle = New Handle(intHandle)
         AcadObjectToObjectID = Application.DocumentManager.MdiActiveDocument.Database.GetObjectId(False, objHandle, 0)
     End Function
@@ -589,7 +589,7 @@ final:
 
         Dim msg2 As String
         If USEFILTRO Then msg2 = H(242) Else msg2 = H(243)
-        Dim N As String
+        Dim PRTID_AMOSTRA As String
         If col.Count > 1 Then
             AcadApp.ActiveDocument.Utility.InitializeUserInput(0, H(242) & " " & H(243))
             Try
@@ -605,7 +605,7 @@ final:
                 Try
                     ' With the filter on, only parts whose PrtID matches this sample are replaced.
                     AcadApp.ActiveDocument.Utility.GetEntity(prtend, WPR, H(30)) 'mensagem na barra de status (escolha a sáida)
-                    N = prtend.PartDataRecord.Find("PrtID").Tag
+                    PRTID_AMOSTRA = prtend.PartDataRecord.Find("PrtID").Tag
                 Catch
                     logme(H(7)) 'cancelado pelo usuario
                     Exit Sub
@@ -629,7 +629,7 @@ final:
             For Each s As IAeccPipeNetworkPart In ss2
                 If pmeter.count_and_cancel Then Exit For
                 If col.Count > 1 And USEFILTRO Then
-                    If s.PartDataRecord.Find("PrtID").Tag <> N Then GoTo proximo
+                    If s.PartDataRecord.Find("PrtID").Tag <> PRTID_AMOSTRA Then GoTo proximo
                 End If
                 ' NET is set to each part's own network before the part is replaced.
                 NET = get_network(s)
@@ -651,9 +651,7 @@ proximo:
     ''' compared by name.
     ''' </summary>
     Public Function move_pipes_and_structures(ByVal rededestino As AeccPipeNetwork, ByVal sspvs As Object, ByVal sstubos As Object) As Boolean
-        Dim problemas As Boolean = True
-        Dim WPR1(2) As Double
-        Dim WPR(2) As Double
+        Dim sem_problemas As Boolean = True
 
 
         Dim PARTFAmily As AeccPartFamily
@@ -673,7 +671,7 @@ proximo:
                 IDXS = is_in_partlist(s)
                 If IDXS Is Nothing Then
                     logme(String.Format(H(11), s.Name))
-                    problemas = False
+                    sem_problemas = False
                 Else
                     PARTFAmily = PARTLIST.Item(IDXS(0))
                     pf = PARTFAmily.SizeFilters.Item(IDXS(1))
@@ -688,7 +686,7 @@ proximo:
                 IDXS = is_in_partlist(s)
                 If IDXS Is Nothing Then
                     logme(String.Format(H(13), s.Name))
-                    problemas = False
+                    sem_problemas = False
                 Else
                     PARTFAmily = PARTLIST.Item(IDXS(0))
                     pf = PARTFAmily.SizeFilters.Item(IDXS(1))
@@ -697,7 +695,7 @@ proximo:
             End If
         Next
         pmeter.fim()
-        Return problemas
+        Return sem_problemas
     End Function
 
 
@@ -709,11 +707,11 @@ proximo:
     ''' </summary>
     Public Function subst_pv(ByVal oldpv As AeccStructure, ByVal gidnew As String, ByVal rededestino As AeccPipeNetwork, ByVal sf As AeccPartSizeFilter) As AeccStructure
         Dim re As AeccPipeNetwork = get_network(oldpv)
-        Dim bol As Boolean = (re.ObjectID = rededestino.ObjectID)
+        Dim mesmarede As Boolean = (re.ObjectID = rededestino.ObjectID)
         Dim newpv As AeccStructure
 
         Try
-            If bol And True Then
+            If mesmarede Then
                 ' Since we are using Description as one of my parameter to populate my query filter we are losing the field values everytime after swap.
                 Dim desc As String = oldpv.Description
 
@@ -795,7 +793,7 @@ proximo:
 
             ' Connections are moved only within the same network, which is reached here only when
             ' the in-place swap failed.
-            If bol Then disconnect_old_connect_new(oldpv, newpv) 'se é na mesma rede então que passe as conexões todas
+            If mesmarede Then disconnect_old_connect_new(oldpv, newpv) 'se é na mesma rede então que passe as conexões todas
 
             ' The old structure is removed by name before the new one is renamed, so the name is
             ' free when it is assigned.
@@ -814,11 +812,11 @@ proximo:
     Public Function subst_tb(ByVal tuboold As AeccPipe, ByVal gidnew As String, ByVal rededestino As AeccPipeNetwork, ByVal sf As AeccPartSizeFilter) As AeccPipe
         Dim re As AeccPipeNetwork = get_network(tuboold)
 
-        Dim bol As Boolean = (re.ObjectID = rededestino.ObjectID)
+        Dim mesmarede As Boolean = (re.ObjectID = rededestino.ObjectID)
         Dim newtubo As AeccPipe
 
         Try
-            If bol Then
+            If mesmarede Then
                 tuboold.SwapPartFamilyAndSize(gidnew, sf)
 
                 subst_tb = tuboold
@@ -858,7 +856,7 @@ proximo:
 
             ' Each end of the new pipe is connected before the old pipe is detached from that
             ' structure. Every step is tried on its own, so one failure does not stop the others.
-            If bol Then
+            If mesmarede Then
                 With tuboold
                     Try
                         .StartStructure.ConnectToPipe(newtubo, AeccPipeConnectorPos.aeccPipeStart)
@@ -1195,7 +1193,7 @@ proximo:
         ' Searches every network of the active document, in its structures or its pipes depending
         ' on the part type. Returns Nothing when the part is in none.
         Dim isstruct As Boolean = (vla.ObjectName = "AeccDbStructure")
-        Dim prtid As Long = vla.ObjectID
+        Dim objid As Long = vla.ObjectID
 
         For Each O As AeccPipeNetwork In PipeApp.ActiveDocument.PipeNetworks
             Dim l As Object
@@ -1206,7 +1204,7 @@ proximo:
             End If
 
             For Each o2 In l
-                If prtid = o2.ObjectID Then
+                If objid = o2.ObjectID Then
                     Return O
                 End If
             Next
@@ -1218,47 +1216,47 @@ proximo:
 
     Public Function selecione_coletor() As IAeccPipeNetworkPart
         Dim doc As AcadDocument = AcadApp.ActiveDocument
-        Dim o1, o2 As Object
+        Dim ponto, ent As Object
         Dim xtipo, xvalor As Object
         Try
-            doc.Utility.GetEntity(o2, o1, H(30)) 'mensagem na barra de status (escolha a sáida)
+            doc.Utility.GetEntity(ent, ponto, H(30)) 'mensagem na barra de status (escolha a sáida)
 
         Catch
             Return Nothing
         End Try
 
-        Dim tipo As Object = o2.ObjectName
+        Dim tipo As Object = ent.ObjectName
 
         If tipo = "AeccDbPipe" OrElse tipo = "AeccDbStructure" Then
-            selecione_coletor = o2
+            selecione_coletor = ent
         Else
 
             ' A label yields its part directly, or through the labelled object id when that
             ' property fails.
             If tipo = "AeccDbPipeLabel" Then
                 Try
-                    selecione_coletor = o2.pipe
+                    selecione_coletor = ent.pipe
 
                 Catch
-                    selecione_coletor = doc.ObjectIdToObject(o2.LabeledObject)
+                    selecione_coletor = doc.ObjectIdToObject(ent.LabeledObject)
                 End Try
             ElseIf tipo = "AeccDbStructureLabel" Then
                 Try
-                    selecione_coletor = o2.Structure
+                    selecione_coletor = ent.Structure
 
                 Catch
-                    selecione_coletor = doc.ObjectIdToObject(o2.LabeledObject)
+                    selecione_coletor = doc.ObjectIdToObject(ent.LabeledObject)
                 End Try
 
             ElseIf tipo = "AeccDbGraphProfileNetworkPart" OrElse tipo = "AeccDbGraphProfileNetworkPart" Then  '...AeccDbStructureProfileLabel, AeccDbPipeProfileLabel
                 Try
-                    selecione_coletor = o2.GetModelNetworkPart()
+                    selecione_coletor = ent.GetModelNetworkPart()
                 Catch
                     selecione_coletor = Nothing : Exit Function
                 End Try
             ElseIf tipo = "AeccDbStructureProfileLabel" OrElse tipo = "AeccDbPipeProfileLabel" Then
                 Try
-                    selecione_coletor = o2.ProfileNetworkPart.GetModelNetworkPart()
+                    selecione_coletor = ent.ProfileNetworkPart.GetModelNetworkPart()
                 Catch
                     selecione_coletor = Nothing : Exit Function
                 End Try
@@ -1266,7 +1264,7 @@ proximo:
                 ' Drawing text, polylines and hatches carry the part's handle as item 1 of their
                 ' DREN_4 XData.
                 Try
-                    o2.GetXData("DREN_4", xtipo, xvalor)
+                    ent.GetXData("DREN_4", xtipo, xvalor)
                     selecione_coletor = doc.HandleToObject(xvalor(1))
                 Catch
                     selecione_coletor = Nothing
@@ -1284,8 +1282,8 @@ proximo:
         get_calc_list = New AeccPipe() {}
         ' Entries are sorted by key ascending, so shorter branches are walked first and end up
         ' later in the list after the reversal.
-        Dim vvv = BubbleSortArray(do_lst(LASTPV))
-        For Each p In vvv
+        Dim ordenados = BubbleSortArray(do_lst(LASTPV))
+        For Each p In ordenados
             do_lst2(p, get_calc_list)
         Next
         ' The walk lists each pipe before the pipes that drain into it. Reversing it gives an

@@ -16,11 +16,11 @@ Public Module c3d2009
         Dim Dato As AeccPartDataField
         '***************Funciona para C3D2009
         Try
-            Dato = CType(obj.PartDataRecord.Find(tagname), AeccPartDataField)
+            Dato = obj.PartDataRecord.Find(tagname)
         Catch
             Try
                 ' The appended field is named tagname, the name the callers read it by.
-                Dato = CType(obj.PartDataRecord.Append(tagname), AeccPartDataField)
+                Dato = obj.PartDataRecord.Append(tagname)
             Catch
                 MsgBox(tagname & vbCrLf & Err.Description)
                 Exit Sub
