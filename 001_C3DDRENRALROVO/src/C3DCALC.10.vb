@@ -24,7 +24,7 @@ Partial Public Class C3DCALC
 
     Private Sub ExportarPlanilhaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportarPlanilhaToolStripMenuItem.Click
         Dim dialogoSalvar As New SaveFileDialog
-        dialogoSalvar.FileName = CStr(AcadApp.ActiveDocument.FullName) + "(" + NET.Name + ").htm"
+        dialogoSalvar.FileName = AcadApp.ActiveDocument.FullName + "(" + NET.Name + ").htm"
         dialogoSalvar.Filter = "Html File|*.html"
         dialogoSalvar.DefaultExt = "html"
         If dialogoSalvar.ShowDialog() = DialogResult.OK Then
@@ -36,14 +36,14 @@ Partial Public Class C3DCALC
             Dim FileStream As New System.IO.FileStream(dialogoSalvar.FileName, System.IO.FileMode.Create, System.IO.FileAccess.Write)
             Dim StreamWriter As New System.IO.StreamWriter(FileStream)
             StreamWriter.BaseStream.Seek(0, System.IO.SeekOrigin.End)
-            StreamWriter.WriteLine("<html><meta content='text/html; charset=UTF-8' http-equiv='Content-Type'/><title>Rede = " + (NET.Name) + "</title>")
+            StreamWriter.WriteLine("<html><meta content='text/html; charset=UTF-8' http-equiv='Content-Type'/><title>Rede = " + NET.Name + "</title>")
     
             StreamWriter.WriteLine("<link href='file://" + PASTA + "tabelas.css' rel='stylesheet' type='text/css'/>")
-            StreamWriter.WriteLine("<body><h2>" + H(67) + " " + (NET.Name) + "</h2><hr>")
+            StreamWriter.WriteLine("<body><h2>" + H(67) + " " + NET.Name + "</h2><hr>")
 
             '''''''''''''''''''''''IMPRIME CONSTANTES '''''''''''''''''''''''''''''''
             StreamWriter.WriteLine("<h3>" + H(66) + "</h3></br>")
-            Dim LV
+            Dim valor
             Dim licencia As Boolean = Verificar_Lic()
 
             For Each r As DataGridViewRow In DataGridView2.Rows
@@ -57,11 +57,11 @@ Partial Public Class C3DCALC
                     ' For N_EQ, the report prints the DI column's tooltip text instead of the cell
                     ' value.
                     If r.HeaderCell.Value = "N_EQ" Then
-                        LV = DI.ToolTipText
+                        valor = DI.ToolTipText
                     Else
-                        LV = r.Cells("VALOR").FormattedValue
+                        valor = r.Cells("VALOR").FormattedValue
                     End If
-                    StreamWriter.WriteLine("<strong>" & r.Cells("VARIAVEL").Value & " = " & LV & " " & r.Cells("UNIDADE").Value & "</strong></br>")
+                    StreamWriter.WriteLine("<strong>" & r.Cells("VARIAVEL").Value & " = " & valor & " " & r.Cells("UNIDADE").Value & "</strong></br>")
                 End If
             Next
 
@@ -401,18 +401,18 @@ Partial Public Class C3DCALC
     End Sub
 
     Private Sub CalcularPopulaçãoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcularPopulaçãoToolStripMenuItem.Click
-        Dim C As New calc_pop
+        Dim NPOP As New calc_pop
 
-        If C.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If NPOP.ShowDialog() = Windows.Forms.DialogResult.OK Then
             For Each r As DataGridViewRow In DataGridView2.Rows
                 ' The population from the dialog goes only into the row headed PFIM.
                 If r.HeaderCell.Value = "PFIM" Then
-                    r.Cells("VALOR").Value = C.get_pop()
+                    r.Cells("VALOR").Value = NPOP.get_pop()
                 End If
             Next r
         End If
 
-        C.Dispose()
+        NPOP.Dispose()
     End Sub
 
     Private Sub LerEquaçõesDeChuvaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LerEquaçõesDeChuvaToolStripMenuItem.Click
@@ -422,15 +422,15 @@ Partial Public Class C3DCALC
     End Sub
 
     Private Sub SalvarParametrosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalvarParametrosToolStripMenuItem.Click
-        For Each C3D As DataGridViewRow In DataGridView2.Rows
-            If valide_var(CStr(C3D.Tag)) Then
-                With C3D.Cells("VALOR")
+        For Each r As DataGridViewRow In DataGridView2.Rows
+            If valide_var(CStr(r.Tag)) Then
+                With r.Cells("VALOR")
                     ' Mode 1 stores values under "DREN"; every other mode stores them under "RALROVO".
                     ' Each value is keyed by its row header.
                     If CURRENT_CALC_MODE = 1 Then 'verifica se é norma do DREN ou RALROVO
-                        WPPS("DREN", CStr(C3D.HeaderCell.Value), CStr(C3D.Cells("VALOR").Value))
+                        WPPS("DREN", CStr(r.HeaderCell.Value), CStr(.Value))
                     Else
-                        WPPS("RALROVO", CStr(C3D.HeaderCell.Value), CStr(C3D.Cells("VALOR").Value))
+                        WPPS("RALROVO", CStr(r.HeaderCell.Value), CStr(.Value))
                     End If
                 End With
             End If
@@ -470,11 +470,11 @@ Partial Public Class C3DCALC
     End Sub
 
     Private Sub CalcularToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcularToolStripMenuItem1.Click
-        Dim N As New CALCTC
-        If N.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        Dim NCALCTC As New CALCTC
+        If NCALCTC.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Only the row under the context menu receives the computed TC.
-            DataGridView1("DTCBL", MOUSEROW).Value = N.TC
+            DataGridView1("DTCBL", MOUSEROW).Value = NCALCTC.TC
         End If
-        N.Dispose()
+        NCALCTC.Dispose()
     End Sub
 End Class

@@ -14,7 +14,7 @@ Partial Public Class C3DCALC
 	''' domain 1 with pipe types below.
 	''' </summary>
 	Private Sub BTSUBSTPV_Click(sender As Object, e As EventArgs) Handles BTSUBSTPV.Click
-		Dim dialogo As New SUBSTPV(CType(2, AeccPipeNetworkDomain), PARTLIST)
+		Dim dialogo As New SUBSTPV(AeccPipeNetworkDomain.aeccStructureDomain, PARTLIST)
 		If dialogo.ShowDialog = Windows.Forms.DialogResult.OK Then
 			PROCESSA_EVENTOS = False
 			' Undo is saved before the lists change so it holds the state before the swap.
@@ -36,7 +36,7 @@ Partial Public Class C3DCALC
 
 
 	Private Sub BTSUBSTTB_Click(sender As Object, e As EventArgs) Handles BTSUBSTTB.Click
-		Dim dialogo As New SUBSTPV(CType(1, AeccPipeNetworkDomain), PARTLIST)
+		Dim dialogo As New SUBSTPV(AeccPipeNetworkDomain.aeccPipeDomain, PARTLIST)
 		If dialogo.ShowDialog = Windows.Forms.DialogResult.OK Then
 			PROCESSA_EVENTOS = False
 			save_to_undo("LTB")
@@ -198,7 +198,7 @@ Partial Public Class C3DCALC
 			' The adjustment is the rim minus ctm, so it is zero for ordinary manholes.
 			pipe_str.SurfaceAdjustmentValue = cota_pv_jus - cota_ls_mont
 
-			pipe_str.ControlSumpBy = CType(1, AeccStructureControlSumpBy)
+			pipe_str.ControlSumpBy = AeccStructureControlSumpBy.aeccControlSumpByElevation
 			pipe_str.RimElevation = cota_pv_jus
 			pipe_str.SumpElevation = cota_ls_jus
 			'se for PV (para ala fica errado )
@@ -285,10 +285,9 @@ Partial Public Class C3DCALC
 								troca_cota(val, False, row_index)
 							Case "DINCTB"
 								save_to_undo("DCFM,DCD")
-								Dim linha = DataGridView1.Rows(row_index)
 								' Converts the slope into a downstream depth. For example, DCTJ
 								' 102.0 - (LCFM 100.0 - 50 × 0.01) = 2.5.
-								troca_cota(linha.Cells("DCTJ").Value - (LCFM(row_index) - DataGridView1.Item("DEXT", row_index).Value * val), False, row_index)
+								troca_cota(.Rows(row_index).Cells("DCTJ").Value - (LCFM(row_index) - DataGridView1.Item("DEXT", row_index).Value * val), False, row_index)
 							Case "DCOEF"
 								save_to_undo("DCOEF")
 								LCOEF(row_index) = val

@@ -12,12 +12,6 @@ Imports System.Math
 Partial Public Class C3DCALC
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-
-
-
-#End Region
 
 
     Public Structure exportline
@@ -83,8 +77,8 @@ Partial Public Class C3DCALC
         Dim PSTRUT As Collection = C3DRENESG.get_lista(C3DRENESG.LSTRUCTURE_TYPE, Nothing)
 
 
-        ' Passes True unless ClipboardCopyMode is Disable (0).
-        Dim NRESUMO As New RESUMO(PSTRUT, PTUBO, Me.semec, Me.seman, Me.srmec, Me.srmean, 0 <> Me.DataGridView1.ClipboardCopyMode, Me.Text)
+        ' Passes True unless ClipboardCopyMode is Disable.
+        Dim NRESUMO As New RESUMO(PSTRUT, PTUBO, Me.semec, Me.seman, Me.srmec, Me.srmean, DataGridViewClipboardCopyMode.Disable <> Me.DataGridView1.ClipboardCopyMode, Me.Text)
 
         NRESUMO.ShowDialog()
         NRESUMO.Dispose()

@@ -17,8 +17,8 @@ Partial Class C3DCALC
 
     <CommandMethod("C3DCalc")>
     Public Sub C3DCalc()
-        Dim eixo As IAeccPipeNetworkPart
-        Dim st As AeccStructure = get_calc_type(eixo)
+        Dim parte As IAeccPipeNetworkPart
+        Dim st As AeccStructure = get_calc_type(parte)
 
         ' When no calculation type is found, the command does nothing.
         If st Is Nothing = False Then
@@ -71,20 +71,19 @@ Partial Class C3DCALC
 
             ' A picked structure has no row of its own. Its row becomes that of its outgoing pipe
             ' when get_pipe_out returns 1, otherwise the last pipe in LTUBO.
-            If eixo.ObjectName = "AeccDbStructure" Then
-                Dim tb = CType(eixo, AeccStructure)
+            If parte.ObjectName = "AeccDbStructure" Then
+                Dim pv = CType(parte, AeccStructure)
                 Dim tube As AeccPipe
-                Dim out As Integer = get_pipe_out(tb, tube)
-                If out = 1 Then
-                    eixo = tube
+                If get_pipe_out(pv, tube) = 1 Then
+                    parte = tube
                 Else
-                    eixo = LTUBO(QTD)
+                    parte = LTUBO(QTD)
                 End If
             End If
 
             ' IndexOf gives -1 when the part is not in LTUBO, and -1 is not a valid row index
             ' here, so the picked part must belong to the calculated list.
-            Dim ind As Integer = Array.IndexOf(LTUBO, eixo)
+            Dim ind As Integer = Array.IndexOf(LTUBO, parte)
             DataGridView1.FirstDisplayedScrollingRowIndex = ind
 
             ' Clearing every selection first leaves only the picked row selected.

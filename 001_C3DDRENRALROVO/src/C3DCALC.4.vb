@@ -158,12 +158,12 @@ Partial Public Class C3DCALC
     ''' </summary>
     Private Sub get_lamina_vel(qi As Double, dn As Double, larg As Double, inctb As Double, n_manning As Double, ByRef lamina As Double, ByRef veloc As Double, ByRef rh As Double)
         Dim vazao, v, c, d, e, vi, qt, r, passo, rd As Double
-        Dim porc As Double
+        Dim prof As Double
         Dim ocq As Integer
 
         v = 0
         c = 0
-        porc = 0
+        prof = 0
         ocq = 1
         d = (dn) / 2
         e = (0.9381 * dn)
@@ -176,7 +176,7 @@ Partial Public Class C3DCALC
         ' When qi exceeds the flow at the starting depth e, the depth is reported as full (lamina
         ' 100). veloc then stays the velocity at e.
         If qi > vazao Then
-            porc = dn
+            prof = dn
         Else
             ' Stops at a discharge match within 0.001 or after 99 passes. vazao changes only where
             ' a match exits the loop.
@@ -193,7 +193,7 @@ Partial Public Class C3DCALC
                 r = (e + d) / 2
                 passo = Math.Abs(e - d)
                 If Math.Abs(qt - qi) <= 0.001 Then
-                    porc = d
+                    prof = d
                     vazao = qt
                     veloc = vi
                     rh = rd
@@ -201,7 +201,7 @@ Partial Public Class C3DCALC
                     Exit While
                 End If
                 If Math.Abs(c - qi) <= 0.001 Then
-                    porc = e
+                    prof = e
                     vazao = c
                     veloc = v
 
@@ -230,7 +230,7 @@ Partial Public Class C3DCALC
                 End If
             End While
             ' A discharge within 0.001 of the flow at e needs no pass: the depth found is e.
-            If ocq = 1 Then porc = e
+            If ocq = 1 Then prof = e
         End If
         ' If no match was found, porc is still 0, so lamina also ends as 0.
         If ocq = 100 Then
@@ -240,7 +240,7 @@ Partial Public Class C3DCALC
 
         End If
         ' Needs dn nonzero. For example, porc 0.3 with dn 0.6 gives 50.
-        lamina = 100 * porc / (dn)
+        lamina = 100 * prof / (dn)
     End Sub
     ''' <summary>
     ''' Circular part-full section. h is the depth, r the radius, c the distance from the centre to
@@ -290,14 +290,14 @@ Partial Public Class C3DCALC
     ''' 2, Rh = 0.25. A negative inctb gives NaN from the square root.
     ''' </summary>
     Private Sub dren_calc_q_ret(h As Double, w As Double, inctb As Double, n_manning As Double, ByRef v As Double, ByRef vazao As Double, ByRef Rh As Double)
-        Dim y As Double
-        Dim y1 As Double
+        Dim A As Double
+        Dim P As Double
 
-        y = w * h
-        y1 = w + (2 * h)
-        Rh = y / y1
+        A = w * h
+        P = w + (2 * h)
+        Rh = A / P
         v = (inctb ^ (0.5)) * (Rh ^ (2 / 3)) / n_manning
-        vazao = y * v
+        vazao = A * v
     End Sub
 
     ''' <summary>
@@ -309,7 +309,7 @@ Partial Public Class C3DCALC
         Dim i, c As Integer
         Try
             With LandApp.ActiveDocument
-                e = CType(.Surfaces(surfname), AeccSurface).SampleElevations(x1, y1, x2, y2)
+                e = .Surfaces(surfname).SampleElevations(x1, y1, x2, y2)
                 ' Three samples give UBound 8, so 16/3 rounds to 5, which is six slots for three
                 ' pairs.
                 ReDim ef((UBound(e) * 2) / 3)
@@ -440,9 +440,9 @@ Partial Public Class C3DCALC
             Next
         Next
         Dim i As Integer
-        Dim maxv As Double
+        Dim area As Double
         Dim k As Integer
-        Dim val As Double
+        Dim soma_ext As Double
         '--se houver estruturas interligadas no lado de jusante repete o trecho--
         For i = 0 To QTD
             LPOUT(i) = get_next_index(i)
@@ -462,24 +462,24 @@ Partial Public Class C3DCALC
                 ' contributing area. A missing or bad handle gives 0.
                 LTUBO(i).StartStructure.GetXData("DREN_4", xids, xdat)
                 If xdat Is Nothing Then
-                    maxv = 0
+                    area = 0
                 Else
                     Try
-                        maxv = AcadApp.ActiveDocument.HandleToObject(CStr(xdat(1))).Area
+                        area = AcadApp.ActiveDocument.HandleToObject(CStr(xdat(1))).Area
                     Catch
-                        maxv = 0
+                        area = 0
                     End Try
                 End If
-                DataGridView1.Item("DAREA", i).Value = maxv
+                DataGridView1.Item("DAREA", i).Value = area
                 ' The C and DTCBL values are editable only for pipes that have an area.
-                do_edit_cell(i, "DC", maxv <> 0)
-                do_edit_cell(i, "DTCBL", maxv <> 0)
+                do_edit_cell(i, "DC", area <> 0)
+                do_edit_cell(i, "DTCBL", area <> 0)
             Else  'RALROVO
-                val = 0
+                soma_ext = 0
                 For Each k In LALLDESC(i)
-                    val = val + DataGridView1.Item("DEXT", k).Value
+                    soma_ext = soma_ext + DataGridView1.Item("DEXT", k).Value
                 Next
-                DataGridView1.Item("DSEXT", i).Value = val
+                DataGridView1.Item("DSEXT", i).Value = soma_ext
             End If
 
         Next

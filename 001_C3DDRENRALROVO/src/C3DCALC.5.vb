@@ -191,30 +191,30 @@ Partial Public Class C3DCALC
     Private Sub set_dn_datasource(ByVal i As Integer)
 
 
-        Dim tb As New DataTable
-        tb.Columns.Add(New DataColumn("DISPLAY",
+        Dim tabela As New DataTable
+        tabela.Columns.Add(New DataColumn("DISPLAY",
                                        System.Type.GetType("System.String")))
-        tb.Columns.Add(New DataColumn("VALOR",
+        tabela.Columns.Add(New DataColumn("VALOR",
                                     System.Type.GetType("System.Int32")))
-        Dim rt As DataRow
+        Dim linha As DataRow
         Dim jj As Integer = 0
         For Each a As AeccPartSizeFilter In
                      DirectCast(PARTLIST.Item(LPIPE_TYPE(i).PF), IAeccPartFamily).SizeFilters
 
-            rt = tb.NewRow
-            rt.Item("DISPLAY") = a.Name
+            linha = tabela.NewRow
+            linha.Item("DISPLAY") = a.Name
             ' VALOR is the zero-based position of the size filter in the family. The DDN cell
             ' value must be one of these indices.
-            rt.Item("VALOR") = jj
+            linha.Item("VALOR") = jj
             jj += 1
-            tb.Rows.Add(rt)
+            tabela.Rows.Add(linha)
 
         Next
 
         Dim combo As DataGridViewComboBoxCell = DataGridView1.Item("DDN", i)
 
 
-        combo.DataSource = tb
+        combo.DataSource = tabela
         combo.DisplayMember = "DISPLAY"
         combo.ValueMember = "VALOR"
 
@@ -236,29 +236,27 @@ Partial Public Class C3DCALC
     End Sub
 
     Private Sub POPULA_CXA()
-        Dim ext, soma_ext, A, AREA As Double
+        Dim soma_area, soma_cxa, AREA As Double
 
         For i = 0 To QTD
 
             AREA = DataGridView1.Item("DAREA", i).Value
-            A = (LC(i) * AREA)
+            DataGridView1.Item("DCXA", i).Value = LC(i) * AREA
 
-            DataGridView1.Item("DCXA", i).Value = A
-
-            soma_ext = 0
-            ext = 0
+            soma_cxa = 0
+            soma_area = 0
 
             ' Only the indices in LALLDESC(i) are summed, so the row's own C·A counts only if i is
             ' in that list. For example, C 0.6 and area 2 give DCXA 1.2.
             For Each j As Integer In LALLDESC(i)
 
-                soma_ext += DataGridView1.Item("DCXA", j).Value
-                ext += DataGridView1.Item("DAREA", j).Value
+                soma_cxa += DataGridView1.Item("DCXA", j).Value
+                soma_area += DataGridView1.Item("DAREA", j).Value
 
             Next
 
-            DataGridView1.Item("DSCXA", i).Value = soma_ext
-            DataGridView1.Item("DSAREAREAL", i).Value = ext
+            DataGridView1.Item("DSCXA", i).Value = soma_cxa
+            DataGridView1.Item("DSAREAREAL", i).Value = soma_area
 
         Next
     End Sub
@@ -339,7 +337,7 @@ Partial Public Class C3DCALC
         srmec = 0
         Dim i, j, kk, ntr As Integer
         Dim elevs As Object
-        Dim p, vs, vm, descarga, qsec, velr, TVAZ, qc, A, lam, laminc, velc, qjus, alt As Double
+        Dim rh, vs, vm, area_secao, qsec, velr, TVAZ, qc, intensidade, lam, laminc, velc, qjus, alt As Double
         Dim eval As EquationEvaluator
 
         If CURRENT_CALC_MODE = 1 Then
@@ -357,13 +355,13 @@ Partial Public Class C3DCALC
             TF = K1 * K2 * QMF / LTOTALFIC
 
 
-            For Each gg As DataGridViewRow In DataGridView2.Rows
+            For Each lin As DataGridViewRow In DataGridView2.Rows
 
-                If gg.HeaderCell.Value = "TI" Then
-                    gg.Cells.Item("VALOR").Value = TI
+                If lin.HeaderCell.Value = "TI" Then
+                    lin.Cells.Item("VALOR").Value = TI
                 End If
-                If gg.HeaderCell.Value = "TF" Then
-                    gg.Cells.Item("VALOR").Value = TF
+                If lin.HeaderCell.Value = "TF" Then
+                    lin.Cells.Item("VALOR").Value = TF
                 End If
 
             Next
@@ -417,14 +415,14 @@ Partial Public Class C3DCALC
                     Select Case LPIPE_TYPE(i).TIPO
 
                         Case "BSRC", "BDRC", "BTRC"
-                            velr = (1 / nman) * ((larg * dn / (2 * (larg + dn))) ^ 0.6666666666666666) * (inc ^ 0.5)
+                            velr = (1 / nman) * ((larg * dn / (2 * (larg + dn))) ^ (2 / 3)) * (inc ^ 0.5)
                             qsec = velr * (larg * dn)
                         Case Else
 
                             ' Manning's formula at full section, where the hydraulic radius is
                             ' dn/4. For example, dn 0.6, n 0.013 and slope 0.01 give about 2.17
                             ' m/s and 0.61 m³/s.
-                            velr = (1 / nman) * ((dn / 4) ^ 0.6666666666666666) * (inc ^ 0.5)
+                            velr = (1 / nman) * ((dn / 4) ^ (2 / 3)) * (inc ^ 0.5)
                             qsec = velr * (PI * dn ^ 2) / 4
 
                     End Select
@@ -434,47 +432,47 @@ Partial Public Class C3DCALC
                     velr = 0
                 End If
 
-                A = eval.EvaluateExpression(New Object() {TR, vm})
+                intensidade = eval.EvaluateExpression(New Object() {TR, vm})
 
 
-                myRow.Cells("DI").Value = A
+                myRow.Cells("DI").Value = intensidade
 
                 ' Rational method. With area in m² and intensity in mm/h, dividing by 3600000
                 ' gives m³/s, so C_ret 1, ΣCA 10000 and i 100 give about 0.278.
                 qc = (DataGridView1.Item("DCOEFR", i).Value *
-                        DataGridView1.Item("DSCXA", i).Value * A) / 3600000
+                        DataGridView1.Item("DSCXA", i).Value * intensidade) / 3600000
 
                 Select Case LPIPE_TYPE(i).TIPO
 
                     ' For multi-barrel sections, each barrel carries its share of the flow, and
                     ' the single-barrel capacity is multiplied by the barrel count.
                     Case "BDTC"
-                        get_lamina_vel(qc / 2, dn, 0, inc, nman, lam, velc, p)
+                        get_lamina_vel(qc / 2, dn, 0, inc, nman, lam, velc, rh)
                         qsec *= 2
 
                     Case "BTTC"
 
-                        get_lamina_vel(qc / 3, dn, 0, inc, nman, lam, velc, p)
+                        get_lamina_vel(qc / 3, dn, 0, inc, nman, lam, velc, rh)
                         qsec *= 3
 
                     Case "BQTC"
 
-                        get_lamina_vel(qc / 4, dn, 0, inc, nman, lam, velc, p)
+                        get_lamina_vel(qc / 4, dn, 0, inc, nman, lam, velc, rh)
                         qsec *= 4
 
                     Case "BSRC"
-                        get_lamina_vel(qc, dn, larg, inc, nman, lam, velc, p)
+                        get_lamina_vel(qc, dn, larg, inc, nman, lam, velc, rh)
 
                     Case "BDRC"
-                        get_lamina_vel(qc / 2, dn, larg, inc, nman, lam, velc, p)
+                        get_lamina_vel(qc / 2, dn, larg, inc, nman, lam, velc, rh)
                         qsec *= 2
 
                     Case "BTRC"
-                        get_lamina_vel(qc / 3, dn, larg, inc, nman, lam, velc, p)
+                        get_lamina_vel(qc / 3, dn, larg, inc, nman, lam, velc, rh)
                         qsec *= 3
 
                     Case Else
-                        get_lamina_vel(qc, dn, 0, inc, nman, lam, velc, p)
+                        get_lamina_vel(qc, dn, 0, inc, nman, lam, velc, rh)
 
                 End Select
 
@@ -507,12 +505,12 @@ Partial Public Class C3DCALC
                 qc = sCINI + (SEXTFIC * TF) + qjus
                 ' Flows are floored at QMIN and divided by 1000 before the water depth is
                 ' computed. vm is reused first for tractive stress and then for critical velocity.
-                get_lamina_vel(Max(qsec, QMIN) / 1000, dn, 0, inc, nman, laminc, velr, p)
-                vm = GAMA * p * inc
+                get_lamina_vel(Max(qsec, QMIN) / 1000, dn, 0, inc, nman, laminc, velr, rh)
+                vm = GAMA * rh * inc
                 set_and_color(myRow.Cells("DTT"), vm, (vm < TTRAT), 1)
 
-                get_lamina_vel(Max(qc, QMIN) / 1000, dn, 0, inc, nman, lam, velc, p)
-                vm = 6 * (p * g) ^ 0.5
+                get_lamina_vel(Max(qc, QMIN) / 1000, dn, 0, inc, nman, lam, velc, rh)
+                vm = 6 * (rh * g) ^ 0.5
                 set_and_color(myRow.Cells("DVC"), vm, (vm < velc), 1)
                 set_and_color(myRow.Cells("DVI"), velr, velr > VMAX Or velr < VMIN, 2)
                 set_and_color(myRow.Cells("DVF"), velc, velc > VMAX Or velc < VMIN, 2)
@@ -542,7 +540,7 @@ Partial Public Class C3DCALC
 
             set_and_color(myRow.Cells("DTR"), ntr, (ntr > 0), 3)
             kk = UBound(elevs)
-            descarga = 0
+            area_secao = 0
 
 
             ' Appends the trench bottom at the last and first stations, then repeats the first
@@ -559,14 +557,14 @@ Partial Public Class C3DCALC
             ' Shoelace formula over the closed polygon gives the longitudinal section area. For
             ' example, a 10 m long, 2 m deep rectangle gives 20 m², and with vala 1 that is 20 m³.
             For j = 0 To kk + 4 Step 2
-                descarga = descarga + (elevs(j)) * (elevs(j + 3)) - elevs(j + 2) * (elevs(j + 1))
+                area_secao = area_secao + (elevs(j)) * (elevs(j + 3)) - elevs(j + 2) * (elevs(j + 1))
             Next
 
-            descarga = Abs(descarga) * 0.5
+            area_secao = Abs(area_secao) * 0.5
 
             myRow.Cells("DVALA").Value = vala
 
-            myRow.Cells("DESCMEC").Value = descarga * vala
+            myRow.Cells("DESCMEC").Value = area_secao * vala
 
             semec = semec + myRow.Cells("DESCMEC").Value
 
@@ -583,7 +581,7 @@ Partial Public Class C3DCALC
 
             ' Backfill deducts a box of dnext × ext from the section. The manual backfill deducts
             ' the circular pipe area instead.
-            myRow.Cells("DATERMEC").Value = (descarga - dnext * ext) * vala
+            myRow.Cells("DATERMEC").Value = (area_secao - dnext * ext) * vala
 
             srmec = srmec + myRow.Cells("DATERMEC").Value
 
