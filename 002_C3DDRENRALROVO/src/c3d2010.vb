@@ -54,25 +54,21 @@ Public Module c3d2010
 
 
             Using tx As Transaction = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.TransactionManager.StartTransaction()
-                Dim curva As Object = tx.GetObject(AcadObjectToObjectID(obj), OpenMode.ForWrite)
-                Dim prdr As PartDataRecord = curva.PartData
+                Dim parte As Object = tx.GetObject(AcadObjectToObjectID(obj), OpenMode.ForWrite)
+                Dim prdr As PartDataRecord = parte.PartData
                 Dim dtfld As PartDataField = prdr.GetDataFieldBy(tagname)
                 ' The data type picks the conversion; any other type leaves the value unchanged.
                 Select Case dtfld.DataType
                     Case 1
                         dtfld.Value = CDbl(valor)
-                        Exit Select
                     Case 4
                         dtfld.Value = CStr(valor)
-                        Exit Select
                     Case 2
                         dtfld.Value = CInt(valor)
-                        Exit Select
                     Case 3
                         dtfld.Value = CBool(valor)
-                        Exit Select
                 End Select
-                curva.PartData = prdr
+                parte.PartData = prdr
                 tx.Commit()
             End Using
 
