@@ -30,14 +30,14 @@ Partial Public Class C3DCALC
                                                   ALT_ESC_MAN, PRFMAX, N_EQ, OFFSET, DECLMIN})
 
             'equação determinada pelo usuário
-            Dim tamanho As Short() = New Short(UBound(LCOEFR)) {}
+            Dim tipos As Short() = New Short(UBound(LCOEFR)) {}
             ' The code array has as many entries as LCOEFR, and entry 0 is a 1001, so LCOEFR(0)
             ' must hold an application name.
-            tamanho(0) = 1001
+            tipos(0) = 1001
             For i = 1 To UBound(LCOEFR)
-                tamanho(i) = 1010
+                tipos(i) = 1010
             Next
-            NET.SetXData(tamanho, LCOEFR)
+            NET.SetXData(tipos, LCOEFR)
         Else
             ' Codes 1070 store PINI and PFIM as 16-bit integers, so they must be whole numbers
             ' within the Short range; every other parameter is a 1040 real.
@@ -214,21 +214,21 @@ Partial Public Class C3DCALC
         LPMSURF(lin) = sname
         'ajusta cota de terreno a montante 
         Dim cota As Double
-        Dim pt As AeccStructure
+        Dim pv As AeccStructure
         ' The final row beyond QTD takes the end structure of the last pipe.
         If lin > QTD Then
             'o objetivo do final de projeto é calcular a cota de saída para o última trecho
             ' inclusive para a faixa de cota de poco de visita
-            pt = LTUBO(lin - 1).EndStructure
+            pv = LTUBO(lin - 1).EndStructure
         Else
-            pt = LTUBO(lin).StartStructure
+            pv = LTUBO(lin).StartStructure
         End If
         ' An empty name, a missing surface or a point off the surface falls back to the
         ' structure's rim elevation.
         Try
-            cota = LandApp.ActiveDocument.Surfaces(sname).FindElevationAtXY(pt.Position.X, pt.Position.Y)
+            cota = LandApp.ActiveDocument.Surfaces(sname).FindElevationAtXY(pv.Position.X, pv.Position.Y)
         Catch
-            cota = pt.RimElevation
+            cota = pv.RimElevation
         End Try
         DataGridView1.Item("DCTM", lin).Value = cota
         If LPIN(lin) Is Nothing Then Exit Sub
@@ -238,12 +238,12 @@ Partial Public Class C3DCALC
             DataGridView1.Item("DCTJ", j).Value = cota
         Next
     End Sub
-    Private Function get_calc_type(ByRef TMP As IAeccPipeNetworkPart) As AeccStructure
+    Private Function get_calc_type(ByRef PARTE As IAeccPipeNetworkPart) As AeccStructure
         Dim xdata1 As Short()
         Dim xdata2 As Object()
-        TMP = selecione_coletor()
-        If TMP Is Nothing Then Return Nothing
-        NET = get_network(TMP)
+        PARTE = selecione_coletor()
+        If PARTE Is Nothing Then Return Nothing
+        NET = get_network(PARTE)
         PARTLIST = get_partlist(NET)
         If PARTLIST Is Nothing Then Return Nothing
         'quais trechos e pv têm parte não encontrada na part list
@@ -266,42 +266,40 @@ Partial Public Class C3DCALC
 
 
         ' seleciona o pv de montante. de onde começa a verificação
-        Dim TMP1 As AeccStructure = GET_LAST_PV(TMP)
-        If TMP1 Is Nothing Then Return Nothing
+        Dim PVFIM As AeccStructure = GET_LAST_PV(PARTE)
+        If PVFIM Is Nothing Then Return Nothing
         'verifica o tipo de cálculoa a executar
         NET.GetXData("DREN_4", xdata1, xdata2)
         If Not xdata1 Is Nothing Then
             CURRENT_CALC_MODE = 1
-            Return TMP1
+            Return PVFIM
         End If
         'VÊ SE JÁ CALCULOU UMA VEZ O RALROVO
         NET.GetXData("RALROVO_4", xdata1, xdata2)
         If Not xdata1 Is Nothing Then
             CURRENT_CALC_MODE = 2
-            Return TMP1
+            Return PVFIM
         End If
 
         ' The keyword list is split on spaces, so H(37) and H(38) must not contain spaces.
         AcadApp.ActiveDocument.Utility.InitializeUserInput(0, H(37) + " " + H(38))
-        ' This local TC hides the field of the same name inside this function; the field is not
-        ' changed here.
-        Dim TC As String
+        Dim OPCAO As String
         Try
             ' GetKeyword throws when the prompt is cancelled; that ends the selection with
             ' Nothing.
-            TC = AcadApp.ActiveDocument.Utility.GetKeyword(vbCrLf + String.Format(H(36), H(37), H(38), CALCOPTION))
+            OPCAO = AcadApp.ActiveDocument.Utility.GetKeyword(vbCrLf + String.Format(H(36), H(37), H(38), CALCOPTION))
         Catch
             Return Nothing
         End Try
         ' Pressing Enter with no keyword keeps the previous choice stored in CALCOPTION.
-        If TC = "" Then TC = CALCOPTION
-        CALCOPTION = TC
-        If TC = H(37) Then
+        If OPCAO = "" Then OPCAO = CALCOPTION
+        CALCOPTION = OPCAO
+        If OPCAO = H(37) Then
             CURRENT_CALC_MODE = 1
         Else
             CURRENT_CALC_MODE = 2
         End If
-        Return TMP1
+        Return PVFIM
     End Function
 
     Private Function get_pv_name(ByVal I As Integer, ByVal INI As String) As String
@@ -348,15 +346,15 @@ Partial Public Class C3DCALC
 
     Private Sub mostra_colunas()
 
-        Dim UF As Array 'array de colunas visiveis
+        Dim VISIVEIS As Array 'array de colunas visiveis
 
         If CURRENT_CALC_MODE = 1 Then
-            UF = DREN_COLS.Replace(" ", "").Split(","c)
+            VISIVEIS = DREN_COLS.Replace(" ", "").Split(","c)
         Else
-            UF = RALROVO_COLS.Replace(" ", "").Split(","c)
+            VISIVEIS = RALROVO_COLS.Replace(" ", "").Split(","c)
         End If
         Dim col_name As String
-        Dim j, oper As Integer
+        Dim j, pos As Integer
         For Each col As DataGridViewColumn In DataGridView1.Columns
             ' Each name in COLLSOFF needs a space on both sides.
             If COLLSOFF.IndexOf(" " & col.Name & " ") >= 0 Then
@@ -365,17 +363,17 @@ Partial Public Class C3DCALC
                 ' The column name without its first letter is compared to the list, e.g. "DCTM"
                 ' matches "CTM".
                 col_name = Mid(col.Name, 2, col.Name.Length)
-                oper = -1
-                For j = 0 To UBound(UF)
-                    If UF(j) = col_name Then
-                        oper = j
+                pos = -1
+                For j = 0 To UBound(VISIVEIS)
+                    If VISIVEIS(j) = col_name Then
+                        pos = j
                         Exit For
                     End If
                 Next
-                If oper >= 0 Then
+                If pos >= 0 Then
                     col.Visible = True
                     ' Visible columns follow the order of the configured list.
-                    col.DisplayIndex = oper
+                    col.DisplayIndex = pos
                 Else
                     col.Visible = False
                 End If
@@ -395,15 +393,15 @@ Partial Public Class C3DCALC
 
         If montante Then
             ' Invert is ground minus depth, e.g. DCTM 102.5 and prof 1.5 give 101.0.
-            Dim l As Double = DataGridView1.Item("DCTM", i).Value - prof
-            LCFM(i) = l
-            Dim jj = LPIN(i)
-            If Not jj Is Nothing Then
+            Dim cota As Double = DataGridView1.Item("DCTM", i).Value - prof
+            LCFM(i) = cota
+            Dim entradas = LPIN(i)
+            If Not entradas Is Nothing Then
 
-                For Each j As Integer In jj
+                For Each j As Integer In entradas
                     ' An incoming pipe's downstream invert is raised to the new upstream invert
                     ' when it lies below it; at a "CP" structure it is always set.
-                    If LCD(j) < l Or LSTRUCTURE_TYPE(i).TIPO = "CP" Then LCD(j) = l
+                    If LCD(j) < cota Or LSTRUCTURE_TYPE(i).TIPO = "CP" Then LCD(j) = cota
                 Next
             End If
         Else
@@ -412,20 +410,17 @@ Partial Public Class C3DCALC
     End Sub
 
 
-    ''' <summary>
-    ''' Parameter cd hides the discharge coefficient field of the same name inside this method.
-    ''' </summary>
-    Private Sub define_cota_jusante(ByVal lin As Int32, ByVal cd As Double)
-        LCD(lin) = cd
-        ' The outgoing pipe's upstream invert is lowered to cd when higher; at an "ALA" structure
+    Private Sub define_cota_jusante(ByVal lin As Int32, ByVal cota As Double)
+        LCD(lin) = cota
+        ' The outgoing pipe's upstream invert is lowered to cota when higher; at an "ALA" structure
         ' it is always set.
-        If LCFM(LPOUT(lin)) > cd Or LSTRUCTURE_TYPE(LPOUT(lin)).TIPO = "ALA" Then
-            LCFM(LPOUT(lin)) = cd
+        If LCFM(LPOUT(lin)) > cota Or LSTRUCTURE_TYPE(LPOUT(lin)).TIPO = "ALA" Then
+            LCFM(LPOUT(lin)) = cota
         End If
         If LSTRUCTURE_TYPE(LPOUT(lin)).TIPO = "CP" Then
             'muda todas as jusantes das entradas
             For Each i As Int32 In LPIN(LPOUT(lin))
-                LCD(i) = cd
+                LCD(i) = cota
             Next
         End If
         ' Runs last so depths are corrected from the updated invert arrays.

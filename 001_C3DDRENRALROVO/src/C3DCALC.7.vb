@@ -10,7 +10,6 @@ Partial Public Class C3DCALC
     Private Sub desenha_perfil()
 
         Dim ESTI As Integer
-        Dim ESTF As Integer
         Dim ZI, ZF As Double
         Dim DI, DF As Double
         Dim ALF As Double
@@ -19,9 +18,8 @@ Partial Public Class C3DCALC
         Dim B1 As Bitmap
         Dim GR As Graphics
         Dim MM As Double
-        Dim PT As Object
+        Dim ELEVS As Object
         Dim IND As Integer
-        Dim res
 
         B1 = New Bitmap(PictureBox1.Width, PictureBox1.Height)
 
@@ -58,7 +56,7 @@ Partial Public Class C3DCALC
                 ' pipes.
                 exttotal = ext + OVERDIST * 2
 
-                PT = get_elevs(LTRSURF(ESTI), OXI, OYI, OXF, OYF)
+                ELEVS = get_elevs(LTRSURF(ESTI), OXI, OYI, OXF, OYF)
 
                 ws = PictureBox1.Width
                 hs = PictureBox1.Height
@@ -66,23 +64,23 @@ Partial Public Class C3DCALC
                 maxc = Math.Max(ctm, ctj)
                 minc = Math.Min(cfj, cfm)
 
-                ' Odd indices of PT hold terrain elevations. The vertical range is widened from
+                ' Odd indices of ELEVS hold terrain elevations. The vertical range is widened from
                 ' the pipe's top and invert levels so the terrain always fits in the picture.
-                For I = 1 To UBound(PT) Step 2
-                    maxc = Math.Max(maxc, PT(I))
-                    minc = Math.Min(minc, PT(I))
+                For I = 1 To UBound(ELEVS) Step 2
+                    maxc = Math.Max(maxc, ELEVS(I))
+                    minc = Math.Min(minc, ELEVS(I))
                 Next
 
-                DI = PT(0)
-                DF = PT(1)
+                DI = ELEVS(0)
+                DF = ELEVS(1)
 
                 desenha_prof_err(DI, DF, GR)
 
-                ' PT alternates distance and elevation, so each pass takes one (distance,
+                ' ELEVS alternates distance and elevation, so each pass takes one (distance,
                 ' elevation) pair. The segment runs from the previous pair to this one.
-                For I = 0 To UBound(PT) Step 2
-                    ZI = PT(I)
-                    ZF = PT(I + 1)
+                For I = 0 To UBound(ELEVS) Step 2
+                    ZI = ELEVS(I)
+                    ZF = ELEVS(I + 1)
                     GR.DrawLine(New Pen(PREVIEW_TERRENO, 1), get_pix_h(DF, DI), get_pix_h(ZF, ZI))
                     desenha_prof_err(ZI, ZF, GR)
                     DI = ZI
@@ -180,7 +178,7 @@ Partial Public Class C3DCALC
     Private Sub calcula_sliders()
 
         Dim CURRENT_LINE As Integer
-        Dim MINOF, MAXOF As Double
+        Dim MINOF As Double
         Dim ESTM As Double
 
         If DataGridView1.SelectedRows.Count > 0 Then
@@ -262,30 +260,30 @@ Partial Public Class C3DCALC
     End Sub
 
     Private Sub zomm_to()
-        Dim PT1, PT2, IPT, DOF, TCORR, VCORR
+        Dim PT1, PT2, MINPT, MAXPT, TCORR, VCORR
         Dim PRIMEIRO As Boolean = True
 
         With DataGridView1
             For Each LINHA As DataGridViewRow In DataGridView1.SelectedRows
                 ' Row QTD + 1 has no pipe and is left out of the bounding box.
                 If LINHA.Index <> QTD + 1 Then
-                    LTUBO(LINHA.Index).GetBoundingBox(IPT, DOF)
+                    LTUBO(LINHA.Index).GetBoundingBox(MINPT, MAXPT)
                     If PRIMEIRO Then
-                        PT1 = IPT
-                        PT2 = DOF
+                        PT1 = MINPT
+                        PT2 = MAXPT
                         PRIMEIRO = False
                     Else
-                        If IPT(0) < PT1(0) Then
-                            PT1(0) = IPT(0)
+                        If MINPT(0) < PT1(0) Then
+                            PT1(0) = MINPT(0)
                         End If
-                        If IPT(1) < PT1(1) Then
-                            PT1(1) = IPT(1)
+                        If MINPT(1) < PT1(1) Then
+                            PT1(1) = MINPT(1)
                         End If
-                        If DOF(0) > PT2(0) Then
-                            PT2(0) = DOF(0)
+                        If MAXPT(0) > PT2(0) Then
+                            PT2(0) = MAXPT(0)
                         End If
-                        If DOF(1) > PT2(1) Then
-                            PT2(1) = DOF(1)
+                        If MAXPT(1) > PT2(1) Then
+                            PT2(1) = MAXPT(1)
                         End If
                     End If
                 End If
@@ -307,12 +305,12 @@ Partial Public Class C3DCALC
     End Sub
 
     Private Sub salva_estado_colunas()
-        Dim DRENLAY_OFF_COLS As String = ""
+        Dim COLS_VISIVEIS As String = ""
         ' The visible column shown last (Mono's Columns.GetLastColumn always gives Nothing).
         Dim LASTCOLUMN As DataGridViewColumn = DataGridView1.Columns.Cast(Of DataGridViewColumn).Where(Function(C) C.Visible).OrderBy(Function(C) C.DisplayIndex).LastOrDefault()
 
         If LASTCOLUMN IsNot Nothing Then
-            Dim LC(LASTCOLUMN.DisplayIndex) As String
+            Dim NOMES(LASTCOLUMN.DisplayIndex) As String
 
             For I = 0 To DataGridView1.Columns.Count - 1
                 With DataGridView1.Columns(I)
@@ -322,52 +320,52 @@ Partial Public Class C3DCALC
                             ' The text is placed by display order, without the first character of
                             ' the name. Hidden columns leave Nothing slots, and String.Concat
                             ' treats them as empty.
-                            LC(.DisplayIndex) = ", " + .Name.Substring(1)
+                            NOMES(.DisplayIndex) = ", " + .Name.Substring(1)
                         End If
                     End If
                 End With
             Next
 
-            DRENLAY_OFF_COLS = String.Concat(LC)
+            COLS_VISIVEIS = String.Concat(NOMES)
         End If
 
         ' Each entry starts with ", ", which Substring(2) removes. For example, ", A, B" becomes
         ' "A, B". With no visible column, the result is "".
-        If DRENLAY_OFF_COLS = "" Then
-            DRENLAY_OFF_COLS = ", "
+        If COLS_VISIVEIS = "" Then
+            COLS_VISIVEIS = ", "
         End If
 
         If CURRENT_CALC_MODE = 1 Then
-            DREN_COLS = DRENLAY_OFF_COLS.Substring(2)
+            DREN_COLS = COLS_VISIVEIS.Substring(2)
         Else
-            RALROVO_COLS = DRENLAY_OFF_COLS.Substring(2)
+            RALROVO_COLS = COLS_VISIVEIS.Substring(2)
         End If
 
     End Sub
 
     Private Sub read_eqs()
         Dim I As Integer = 0
-        Dim ESTINI, R As String
-        Dim IND
+        Dim ENTRADA As String
+        Dim CAMPOS
         Dim DR As DataRow
-        Dim FIM As Boolean = True
+        Dim ACHOU As Boolean = True
 
         DT_EQ.Clear()
 
-        While FIM
+        While ACHOU
             ' Keys 0, 1, 2 and so on are read until the first empty one, so a gap in the numbering
             ' ends the list.
-            ESTINI = GPPS(INIFILE, "EQS", I, "")
-            FIM = (ESTINI <> "")
-            If FIM Then
+            ENTRADA = GPPS(INIFILE, "EQS", I, "")
+            ACHOU = (ENTRADA <> "")
+            If ACHOU Then
                 ' The entry is city, state, equation. Any comma inside the equation would split
                 ' it, and only the third field is kept.
-                IND = ESTINI.Split(",")
+                CAMPOS = ENTRADA.Split(",")
                 DR = DT_EQ.NewRow()
                 DR("ID") = I
-                DR("ESTADO") = IND(1)
-                DR("CIDADE") = IND(0)
-                DR("EQ") = IND(2)
+                DR("ESTADO") = CAMPOS(1)
+                DR("CIDADE") = CAMPOS(0)
+                DR("EQ") = CAMPOS(2)
                 DT_EQ.Rows.Add(DR)
                 I += 1
             End If
@@ -385,20 +383,20 @@ Partial Public Class C3DCALC
     End Sub
 
     Private Sub corrige_profs(ByVal i As Integer)
-        Dim CFTEMP As Double
+        Dim PROFMIN As Double
 
         If CORRIGEDPROF Then
             get_lin_values(i)
 
             ' For example, cover 1.00, dn 0.40, wtk 0.05 and margin 0.02 give 1.47. With ctm =
             ' 100.00 the invert becomes 98.53.
-            CFTEMP = COBRIMENTO + dn + wtk + 0.02
+            PROFMIN = COBRIMENTO + dn + wtk + 0.02
 
             If gsem + COBRIMENTO > ctm Then
-                LCFM(i) = ctm - CFTEMP
+                LCFM(i) = ctm - PROFMIN
             End If
             If cd + wtk + dn + COBRIMENTO > ctj Then
-                LCD(i) = ctj - CFTEMP
+                LCD(i) = ctj - PROFMIN
                 ' The downstream pipe's upstream invert is never left above this pipe's downstream
                 ' invert.
                 LCFM(LPOUT(i)) = Math.Min(LCFM(LPOUT(i)), LCD(i))
@@ -460,7 +458,6 @@ Partial Public Class C3DCALC
         Dim PF, SF As Integer
         Dim TIPO As String
         Dim DNMIN As Double
-        Dim ATUAL
 
         corrige_profs(I)
 

@@ -101,10 +101,10 @@ Partial Public Class C3DCALC
     ''' Scalars are returned by value. Array-backed names return a new array, so later edits to the
     ''' live array leave the snapshot unchanged.
     ''' </summary>
-    Private Function get_var(ByVal [var] As String)
+    Private Function get_var(ByVal nome As String)
 
         Dim value As Object
-        Select Case [var]
+        Select Case nome
             Case "N_EQ" : value = N_EQ
             Case "RENUM" : value = RENUM
             Case "COEF_C" : value = COEF_C
@@ -136,7 +136,7 @@ Partial Public Class C3DCALC
             ' error.
             Case Else
                 Dim temp
-                Select Case [var]
+                Select Case nome
                     Case "DCOEF" : temp = LCOEF
                     Case "DCD" : temp = LCD
                     Case "DCFM" : temp = LCFM
@@ -167,12 +167,12 @@ Partial Public Class C3DCALC
     Private Sub save_to_undo(ByVal colunas As String)
 
         'line = ",LAY2,N_EQ, RENUM, DECLIV_MIN,..."
-        Dim temp() = colunas.Replace(" ", "").Split(",")
+        Dim nomes() = colunas.Replace(" ", "").Split(",")
         Dim variaveis()
 
-        For i As Integer = 0 To UBound(temp)
+        For i As Integer = 0 To UBound(nomes)
             ReDim Preserve variaveis(i)
-            variaveis(i) = New Object() {temp(i), get_var(temp(i))}
+            variaveis(i) = New Object() {nomes(i), get_var(nomes(i))}
         Next
 
         UNDOLIST.Add(variaveis)
