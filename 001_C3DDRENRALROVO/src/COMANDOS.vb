@@ -182,9 +182,8 @@ Public Module COMANDOS
         If sset2.Count = 0 Then Exit Sub
 
 
-        Dim soma_coletor As String
-        Dim dist_m, dist_menor_h, dist_menor_v, coord_h, v, nova_sta, lixo As Double
-        Dim count As Integer
+        Dim tipo_pv As String
+        Dim dist_m, dist_menor_h, sta_menor, coord_h, v, nova_sta, lixo As Double
         Dim PV As AeccStructure
         Dim DUTO As AeccPipe
         Dim align, align_menor As AeccAlignment
@@ -194,12 +193,12 @@ Public Module COMANDOS
         For Each PV In sset
 
             If objProgress.count_and_cancel() Then Exit For
-            soma_coletor = GET_GID_PROP(PV.PartDataRecord.Find("PrtID").Tag, "TIPO")
+            tipo_pv = GET_GID_PROP(PV.PartDataRecord.Find("PrtID").Tag, "TIPO")
             ' "ALA" and "TL" structures align with a pipe: the outgoing pipe's direction, or
             ' else the reversed direction of the first incoming pipe. Atan2 gives radians
             ' counter-clockwise from +X, so a pipe from (0,0) to (0,5) gives π/2. A structure
             ' with neither pipe falls through to the alignment rule.
-            If soma_coletor = "ALA" Or soma_coletor = "TL" Then
+            If tipo_pv = "ALA" Or tipo_pv = "TL" Then
 
                 If get_pipe_out(PV, DUTO) = 1 Then
                     PV.Rotation = Atan2(DUTO.EndPoint.Y - DUTO.StartPoint.Y, DUTO.EndPoint.X - DUTO.StartPoint.X)
@@ -225,10 +224,10 @@ Public Module COMANDOS
             For Each align In sset2
                 ' StationOffsetEx returns 0 on success. Alignments the point does not project
                 ' onto are skipped.
-                If align.StationOffsetEx(PV.Position.X, PV.Position.Y, 0.0001, nova_sta, dist_m) = 0 Then
+                If align.StationOffsetEx(PV.Position.X, PV.Position.Y, 0.0001, nova_sta, dist_m) = AeccAlignmentReturnValue.aeccTrue Then
                     If Abs(dist_m) < dist_menor_h Then
                         dist_menor_h = Abs(dist_m)
-                        dist_menor_v = nova_sta
+                        sta_menor = nova_sta
                         align_menor = align
                     End If
                 End If
@@ -236,7 +235,7 @@ Public Module COMANDOS
 
             ' Station with zero offset gives the foot point on the nearest alignment, so the
             ' structure is turned to face it. lixo is discarded.
-            If align_menor IsNot Nothing AndAlso align_menor.PointLocationEx(dist_menor_v, 0.0, 0.0001, coord_h, v, lixo) = 0 Then
+            If align_menor IsNot Nothing AndAlso align_menor.PointLocationEx(sta_menor, 0.0, 0.0001, coord_h, v, lixo) = AeccAlignmentReturnValue.aeccTrue Then
                 PV.Rotation = Atan2(v - PV.Position.Y, coord_h - PV.Position.X)
             End If
 
@@ -268,7 +267,7 @@ Public Module COMANDOS
 
             Dim ALIGN As AeccAlignment = get_nearst_align(PV, sset2, True)
             ' Only assign the alignment when the structure projects onto it.
-            If ALIGN.StationOffsetEx(PV.Position.X, PV.Position.Y, 0.0001, nova_sta, dist_m) = 0 Then
+            If ALIGN.StationOffsetEx(PV.Position.X, PV.Position.Y, 0.0001, nova_sta, dist_m) = AeccAlignmentReturnValue.aeccTrue Then
                 PV.Alignment = ALIGN
             End If
 
@@ -305,7 +304,7 @@ Public Module COMANDOS
             If objProgress.count_and_cancel() Then Exit For
 
             Dim ALIGN As AeccAlignment = get_nearst_align(PV, sset2, False)
-            If ALIGN.StationOffsetEx(PV.Position.X, PV.Position.Y, 0.0001, nova_sta, dist_m) = 0 Then
+            If ALIGN.StationOffsetEx(PV.Position.X, PV.Position.Y, 0.0001, nova_sta, dist_m) = AeccAlignmentReturnValue.aeccTrue Then
                 ' The sign of the current offset picks the side. An offset of exactly 0 goes
                 ' to the negative side.
                 If dist_m > 0.0 Then
@@ -318,7 +317,7 @@ Public Module COMANDOS
                 ' moves to -2.0 at the same station.
                 If Abs(Abs(dist_m) - offsetDIST.Value) < offsetERRO.Value Then
                     Dim h, v, lixo As Double
-                    If ALIGN.PointLocationEx(nova_sta, offset, 0.0001, h, v, lixo) = 0 Then
+                    If ALIGN.PointLocationEx(nova_sta, offset, 0.0001, h, v, lixo) = AeccAlignmentReturnValue.aeccTrue Then
                         ' Move the structure, then snap the outgoing pipe's start and every
                         ' incoming pipe's end to the same XY so they stay attached. Z is not
                         ' changed.
@@ -624,8 +623,8 @@ Public Module COMANDOS
     <CommandMethod("C3DMoveToNetWork")>
     Public Sub C3DMoveToNetWork()
 
-        Dim pass As AeccPipeNetwork
-        Dim pass_0 As String
+        Dim rede As AeccPipeNetwork
+        Dim nome_rede As String
         Dim sset As AcadSelectionSet
         Dim ITEM_SEL As Object
         Dim REDE_PV As New Collection
@@ -634,18 +633,18 @@ Public Module COMANDOS
         sset = get_selectionset("AECC_STRUCTURE,AECC_PIPE", H(96) & vbNewLine, "C3DREN_SELECTION")
         If sset.Count = 0 Then Exit Sub
 
-        pass_0 = AcadApp.ActiveDocument.Utility.GetString(1, vbNewLine & H(97) & vbNewLine)
-        If pass_0 = "" Then Exit Sub
+        nome_rede = AcadApp.ActiveDocument.Utility.GetString(1, vbNewLine & H(97) & vbNewLine)
+        If nome_rede = "" Then Exit Sub
 
         Try
             ' Item throws when no network has that name, which leads to creating it below.
-            pass = PipeApp.ActiveDocument.PipeNetworks.Item(pass_0)
-            PARTLIST = get_partlist(pass)
+            rede = PipeApp.ActiveDocument.PipeNetworks.Item(nome_rede)
+            PARTLIST = get_partlist(rede)
         Catch
-            pass = PipeApp.ActiveDocument.PipeNetworks.Add(pass_0)
+            rede = PipeApp.ActiveDocument.PipeNetworks.Add(nome_rede)
             PARTLIST = get_partlist2()
             Try
-                pass.ReferencePartList = PARTLIST
+                rede.ReferencePartList = PARTLIST
             Catch
 
             End Try
@@ -663,7 +662,7 @@ Public Module COMANDOS
             End If
         Next
 
-        move_pipes_and_structures(pass, REDE_PV, REDE_DUTO)
+        move_pipes_and_structures(rede, REDE_PV, REDE_DUTO)
 
     End Sub
 
@@ -677,10 +676,10 @@ Public Module COMANDOS
         For index = 0 To obj.PartDataRecord.Count - 1
             ' Each field has its own Try, so one unreadable field does not stop the listing.
             Try
-                Dim x As IAeccPartDataField
-                x = obj.PartDataRecord.Item(index)
-                logme(x.Name & "   (" & x.Description & ") = " & x.Tag & "  " & x.Units)
-                x = Nothing
+                Dim campo As IAeccPartDataField
+                campo = obj.PartDataRecord.Item(index)
+                logme(campo.Name & "   (" & campo.Description & ") = " & campo.Tag & "  " & campo.Units)
+                campo = Nothing
             Catch
                 logme(obj.PartDataRecord.Item(index).Name & " Erro")
             End Try

@@ -11,7 +11,7 @@ Friend Class EquationEvaluator
     Public Sub New(ByVal expression As String)
         Dim provider As CodeDomProvider = New VBCodeProvider()
 
-        Dim ss = "Imports System.Math" & vbCrLf & "Public Module Module1" & vbCrLf & "Function Foo(Tr as double, tc as double) as Double" & vbCrLf & "Return " & expression & vbCrLf & "End Function" & vbCrLf & "End Module"
+        Dim fonte = "Imports System.Math" & vbCrLf & "Public Module Module1" & vbCrLf & "Function Foo(Tr as double, tc as double) as Double" & vbCrLf & "Return " & expression & vbCrLf & "End Function" & vbCrLf & "End Module"
 
         ' Configure parameters
         Dim compilerParams =
@@ -20,7 +20,7 @@ Friend Class EquationEvaluator
                 .GenerateInMemory = True
                       }
 
-        results = provider.CompileAssemblyFromSource(compilerParams, ss)
+        results = provider.CompileAssemblyFromSource(compilerParams, fonte)
 
         Dim errors As String
         If results.Errors.Count > 0 Then

@@ -98,10 +98,8 @@ Public Class INICIALIZACAO
     End Sub
     Private Function GetCommands() As String()
         Dim Comandos() As String = {}
-        Dim D() As System.Type = System.Reflection.Assembly.GetExecutingAssembly().GetExportedTypes()
-        For Each T As Type In D
-            Dim MI() As MethodInfo = T.GetMethods()
-            For Each Method As MethodInfo In MI
+        For Each T As Type In System.Reflection.Assembly.GetExecutingAssembly().GetExportedTypes()
+            For Each Method As MethodInfo In T.GetMethods()
                 For Each myAttributes As Object In Method.GetCustomAttributes( _
                     GetType(Autodesk.AutoCAD.Runtime.CommandMethodAttribute), True)
                     Dim myA As CommandMethodAttribute = CType(myAttributes, CommandMethodAttribute)

@@ -40,7 +40,7 @@ Public Class LABEL_CONDICIONAL
         cb_tq.SelectedIndex = 0
         cb_struc.SelectedIndex = 0
 
-        For Each eRede As AeccPipeNetwork In CType(PipeApp.ActiveDocument, Object).PipeNetworks
+        For Each eRede As AeccPipeNetwork In PipeApp.ActiveDocument.PipeNetworks
 
             lst_strucs.Items.Add(eRede.Name)
 

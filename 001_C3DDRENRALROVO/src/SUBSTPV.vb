@@ -19,9 +19,9 @@ Public Class SUBSTPV
         Else
             retrieve_list(PL, dom)
         End If
-        Me.Text = (H(6))
-        BTOK.Text = (H(205))
-        BTCANCL.Text = (H(204))
+        Me.Text = H(6)
+        BTOK.Text = H(205)
+        BTCANCL.Text = H(204)
     End Sub
 
 
@@ -55,10 +55,10 @@ Public Class SUBSTPV
                         NF2.ImageKey = "TB.PNG"
                         NF2.SelectedImageKey = "TB.PNG"
                     End If
-                    For GHJ As Integer = 0 To p.PartDataRecord.Count - 1
+                    For i As Integer = 0 To p.PartDataRecord.Count - 1
                         ' A property that fails to read drops only its own line.
                         Try
-                            Dim NF22 As TreeNode = NF2.Nodes.Add((p.PartDataRecord.Item(GHJ).Name & " = " & p.PartDataRecord.Item(GHJ).Tag & " " & p.PartDataRecord.Item(GHJ).Units & " (" & p.PartDataRecord.Item(GHJ).Description & ")"))
+                            Dim NF22 As TreeNode = NF2.Nodes.Add(p.PartDataRecord.Item(i).Name & " = " & p.PartDataRecord.Item(i).Tag & " " & p.PartDataRecord.Item(i).Units & " (" & p.PartDataRecord.Item(i).Description & ")")
                             NF22.ImageKey = "prop.png"
                             NF22.SelectedImageKey = "prop.png"
                         Catch ex As Exception

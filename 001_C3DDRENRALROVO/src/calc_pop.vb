@@ -48,7 +48,7 @@ Public Class calc_pop
                     (Pop0 * Pop2 - (po1) ^ 2)
             b = -(1 / (0.4343 * d)) * Log10((Pop0 * (k - po1)) /
                             (po1 * (k - Pop0)))
-            a = 2.3025558369790464 * Log10((k - Pop0) / (Pop0))
+            a = (1 / 0.4343) * Log10((k - Pop0) / (Pop0))
 
             Dim ik As Double = a / b
             pop = k / (1 + Exp(a - b * ik))
