@@ -232,14 +232,14 @@ Partial Public Class C3DCALC
             ' A discharge within 0.001 of the flow at e needs no pass: the depth found is e.
             If ocq = 1 Then prof = e
         End If
-        ' If no match was found, porc is still 0, so lamina also ends as 0.
+        ' If no match was found, prof is still 0, so lamina also ends as 0.
         If ocq = 100 Then
             lamina = 0
             veloc = 0
             rh = 0
 
         End If
-        ' Needs dn nonzero. For example, porc 0.3 with dn 0.6 gives 50.
+        ' Needs dn nonzero. For example, prof 0.3 with dn 0.6 gives 50.
         lamina = 100 * prof / (dn)
     End Sub
     ''' <summary>
